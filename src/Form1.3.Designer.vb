@@ -1,0 +1,56 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label_DispSetupSW7 As Label
+    Friend WithEvents Label_DispSetupSW6 As Label
+    Friend WithEvents Label_DispSetupSW5 As Label
+    Friend WithEvents Label_DispSetupSW4 As Label
+    Friend WithEvents Label_DispSetupSW3 As Label
+    Friend WithEvents Label_DispSetupSW2 As Label
+    Friend WithEvents Label_DispSetupSW1 As Label
+    Friend WithEvents Label29 As Label
+    Friend WithEvents Label_InfoTriangle As Label
+    Friend WithEvents TextBox_AccPls As TextBox
+    Friend WithEvents Label47 As Label
+    Friend WithEvents Label48 As Label
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents RadioButton_StartMode_ParaLoad As RadioButton
+    Friend WithEvents RadioButton_StartMode_ParaSet As RadioButton
+    Friend WithEvents Label50 As Label
+    Friend WithEvents Panel_SelectReStartData As Panel
+    Friend WithEvents Button_StartDriveAbs As Button
+    Friend WithEvents CheckBox_M33 As CheckBox
+    Friend WithEvents Button_StartDriveHomeB As Button
+    Friend WithEvents Button_ClrPos As Button
+    Friend WithEvents CheckBox_M34 As CheckBox
+    Friend WithEvents Button_StartDriveAbs0 As Button
+    Friend WithEvents Label13 As Label
+    Friend WithEvents TextBox_Repeat As TextBox
+    Friend WithEvents CheckBox_M35 As CheckBox
+    Friend WithEvents CheckBox_M37 As CheckBox
+    Friend WithEvents CheckBox_M36 As CheckBox
+    Friend WithEvents Label15 As Label
+    Friend WithEvents Label14 As Label
+    Friend WithEvents TextBox_DriveTime As TextBox
+    Friend WithEvents Label17 As Label
+    Friend WithEvents Label16 As Label
+    Friend WithEvents Label18 As Label
+    Friend WithEvents Panel_Idx As Panel
+    Friend WithEvents Panel_Scn As Panel
+    Friend WithEvents Label51 As Label
+    Friend WithEvents TextBox_WaitTime As TextBox
+    Friend WithEvents Label46 As Label
+    Friend WithEvents CheckBox_Emulate_Stop As CheckBox
+    Friend WithEvents CheckBox_Emulate_Home As CheckBox
+    Friend WithEvents CheckBox_Emulate_Op As CheckBox
+    Friend WithEvents CheckBox_Emulate_M2 As CheckBox
+    Friend WithEvents CheckBox_Emulate_M1 As CheckBox
+    Friend WithEvents CheckBox_Emulate_M0 As CheckBox
+    Friend WithEvents CheckBox_InputEmulate As CheckBox
+    Friend WithEvents CheckBox_Emulate_Start As CheckBox
+    Friend WithEvents TextBox_NowCycle As TextBox
+    Friend WithEvents Label41 As Label
+    Friend WithEvents Label53 As Label
+    Friend WithEvents Label54 As Label
+    Friend WithEvents Button_EepClr As Button
+End Class
