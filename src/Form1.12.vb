@@ -6,8 +6,6 @@ Imports System.ComponentModel
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Const TIMER_SEQ_MC_PARA_ALL_WRITE As Int32 = 10
-
 
     '  C1650ドライバ制御
 

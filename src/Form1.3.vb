@@ -10,15 +10,8 @@ Partial Public Class Form1
     'Const
     'aelmk2用
 
-    Const TIMER_SEQ_MC_PARA_ALL_WRITE As Integer = &HA      'シーケンス制御
-    Const TIMER_SEQ_MC_ALL_READ As Integer = &HFF           'シーケンス制御
-    Const TIMER_SEQ_MC_RUN As Integer = &H100                         'シーケンス制御
 
     'ファームアップデート用
-    ''' <summary>
-    ''' 1048576 bytes measured from the lowest record address. The buffer holds one byte more.
-    ''' </summary>
-    Const MAX_BIN_DATA As UInteger = 1024 * 1024
     'Wait時間
 
     Private Sub BackgroundWorker_LogCreate_ProgressChanged(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker_LogCreate.ProgressChanged
@@ -811,7 +804,7 @@ Partial Public Class Form1
         ' example, 3 and 5 give &H305, sent through the 4-byte overload.
         cdata2 = (cdata2 * &H100) And &HFFFFFF00
         cdata2 += cdata
-        tornenex_start(&H86, cdata2)
+        tornenex_start(CByte(&H86), cdata2)
     End Sub
     Private Sub Button_Cmd88h_Click(sender As System.Object, e As System.EventArgs)
         If (change_com_working() = False) Then

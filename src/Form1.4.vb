@@ -5,8 +5,6 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Const TIMER_SEQ_MC_ALL_READ As Integer = &HFF
-
     'Windows フォーム デザイナーで必要です。
 
     Private Sub TextBox_OneShotCmd_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs)

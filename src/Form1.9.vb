@@ -342,7 +342,7 @@ Partial Public Class Form1
             Next
 
             ' Overwrites an existing file; the save dialog has already asked the user.
-            File.WriteAllLines(Csvfilename, ArrayServoParaData, Text.Encoding.GetEncoding("shift_jis"))
+            File.WriteAllLines(Csvfilename, ArrayServoParaData, System.Text.Encoding.GetEncoding("shift_jis"))
 
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message, "エラー")
@@ -371,8 +371,8 @@ Partial Public Class Form1
 
             ' ファイル読み込み
             Dim fs As New FileStream(Csvfilename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            Dim enc As Text.Encoding = _
-                Text.Encoding.GetEncoding("shift_jis")
+            Dim enc As System.Text.Encoding = _
+                System.Text.Encoding.GetEncoding("shift_jis")
             Dim sr As New System.IO.StreamReader(fs, enc)
             Dim reads As String
             Dim reads2() As String
