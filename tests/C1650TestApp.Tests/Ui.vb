@@ -4,7 +4,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' One thread runs every window of the tests, as the program's own thread would; tests hand it
-''' work and wait for what a window shows.
+''' work, wait for what a window shows, and use the windows with real X input (xdotool).
 ''' </summary>
 Friend Module Ui
     Private ReadOnly host As Form = StartHost()
@@ -53,21 +53,64 @@ Friend Module Ui
     End Function
 
     ''' <summary>
-    ''' Shows Form1 and answers its start-up dialog with the port entry at portIndex (-1: the last
-    ''' entry, no port).
+    ''' Shows Form1 and answers its start-up dialog with the port named (Nothing: the last entry of
+    ''' the list, no port).
     ''' </summary>
-    Function StartForm1(Optional portIndex As Integer = -1, Optional setup As Action(Of StartupDialog) = Nothing) As Form1
+    Function StartForm1(Optional port As String = Nothing) As Form1
         Dim form As Form1 = Run(Function() New Form1())
         Post(Sub() form.Show())
-        Dim dlg = OpenForm(Of StartupDialog)()
-        Run(Sub()
-                dlg.ComboBox1.SelectedIndex = If(portIndex < 0, dlg.ComboBox1.Items.Count - 1, portIndex)
-                If setup IsNot Nothing Then setup(dlg)
-                dlg.Button_ComSet.PerformClick()
-            End Sub)
-        WaitFor(Function() form.Visible AndAlso Not dlg.Visible)
+        AnswerStartupDialog(port)
+        WaitFor(Function() form.Visible)
         Return form
     End Function
+
+    Sub AnswerStartupDialog(port As String)
+        Dim dlg = OpenForm(Of StartupDialog)()
+        Run(Sub()
+                dlg.ComboBox1.SelectedIndex = If(port Is Nothing, dlg.ComboBox1.Items.Count - 1, dlg.ComboBox1.Items.IndexOf(port))
+                dlg.Button_ComSet.PerformClick()
+            End Sub)
+        WaitFor(Function() Not dlg.Visible)
+    End Sub
+
+    ''' <summary>Types the path into Mono's open or save dialog and accepts it.</summary>
+    Sub AnswerFileDialog(path As String)
+        Dim dlg = WaitFor(Function() Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "DialogForm"))
+        Run(Sub()
+                dlg.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = path
+                CType(dlg.AcceptButton, Button).PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>Real X input on the middle of the control: "click 1", "mousedown 1", ….</summary>
+    Sub ClickAt(c As Control, Optional action As String = "click 1")
+        Dim p As Point = Run(Function() c.PointToScreen(New Point(c.Width \ 2, c.Height \ 2)))
+        Xdo($"mousemove {p.X} {p.Y} {action}")
+    End Sub
+
+    Sub Xdo(args As String)
+        Using p = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+        Thread.Sleep(100)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks into the box and waits, as a person would, until it has the focus and the handlers
+    ''' of the box it left (which may wait for the port) are done.
+    ''' </summary>
+    Sub ClickInto(box As Control)
+        ClickAt(box)
+        WaitFor(Function() box.Focused)
+        Thread.Sleep(500)
+    End Sub
+
+    ''' <summary>Clicks into the box, puts the text in and presses the key, if one is given.</summary>
+    Sub EnterText(box As TextBox, text As String, Optional key As String = Nothing)
+        ClickInto(box)
+        Run(Sub() box.Text = text)
+        If key IsNot Nothing Then Xdo("key " & key)
+    End Sub
 
     Sub CloseAll()
         Run(Sub()
