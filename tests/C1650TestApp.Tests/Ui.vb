@@ -60,7 +60,8 @@ Friend Module Ui
         Dim form As Form1 = Run(Function() New Form1())
         Post(Sub() form.Show())
         AnswerStartupDialog(port)
-        WaitFor(Function() form.Visible)
+        ' The start-up fixes the window's size last.
+        WaitFor(Function() form.MaximumSize = New Size(720, 540))
         Return form
     End Function
 
