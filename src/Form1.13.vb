@@ -212,7 +212,12 @@ Partial Public Class Form1
         End Select
     End Function
     'DeviceM on/off操作
-    Private Sub Button_DeviceM_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button_DeviceM_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
+        Handles Button_ClrPos.MouseUp, Button_DriveEStop.MouseUp, Button_DriveEStop2.MouseUp, Button_DriveStop.MouseUp, _
+            Button_EepClr.MouseUp, Button_EepSave.MouseUp, Button_EepSave2.MouseUp, Button_ExtIn_Ccw.MouseUp, _
+            Button_ExtIn_Cw.MouseUp, Button_ExtIn_Idx1.MouseUp, Button_ExtIn_Idx2.MouseUp, Button_ExtIn_Idx3.MouseUp, _
+            Button_ExtIn_Idx4.MouseUp, Button_ExtIn_Rtn.MouseUp, Button_StartDriveHome.MouseUp, _
+            Button_StartDriveHomeB.MouseUp, Button_reboot.MouseUp, Button_reboot2.MouseUp, Button_StartDriveCcw.MouseUp
         ' sender.Name is bound at run time, so the sender must expose a Name property.
         Dim led_no As Integer = get_DeviceM_No_from_UI_Name(sender.Name)
         If led_no < 0 Then
@@ -227,7 +232,13 @@ Partial Public Class Form1
     ''' <summary>
     ''' Any mouse button sets the bit, not only the left one.
     ''' </summary>
-    Private Sub Button_DeviceM_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button_DeviceM_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
+        Handles Button_ClrPos.MouseDown, Button_DriveEStop.MouseDown, Button_DriveEStop2.MouseDown, _
+            Button_DriveStop.MouseDown, Button_EepClr.MouseDown, Button_EepSave.MouseDown, Button_EepSave2.MouseDown, _
+            Button_ExtIn_Ccw.MouseDown, Button_ExtIn_Cw.MouseDown, Button_ExtIn_Idx1.MouseDown, _
+            Button_ExtIn_Idx2.MouseDown, Button_ExtIn_Idx3.MouseDown, Button_ExtIn_Idx4.MouseDown, _
+            Button_ExtIn_Rtn.MouseDown, Button_StartDriveHome.MouseDown, Button_StartDriveHomeB.MouseDown, _
+            Button_reboot.MouseDown, Button_reboot2.MouseDown
         Dim led_no As Integer = get_DeviceM_No_from_UI_Name(sender.Name)
         If led_no < 0 Then
             Return

@@ -524,7 +524,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Button_FirmUpdateCancel_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button_FirmUpdateCancel_Click(sender As System.Object, e As System.EventArgs) Handles Button_FirmUpdateCancel.Click
         BackgroundWorker_TornenexOnlineUpdate.CancelAsync()
     End Sub
 

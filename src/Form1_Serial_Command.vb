@@ -351,6 +351,10 @@ Partial Public Class Form1
             TextBox_DriveSpeedL.TextChanged,
             TextBox_DriveRate.TextChanged
 
+        ' The worker fills the maximum speed, acceleration time, move time and ramp pulses.
+        If BackgroundWorker_create_DriveInfo.IsBusy = False Then
+            BackgroundWorker_create_DriveInfo.RunWorkerAsync()
+        End If
     End Sub
 
     ''' <summary>
@@ -511,6 +515,83 @@ Partial Public Class Form1
         req_update_C1650_ParaNo = 3
         CmdAct_WriteWordDevice_StrData(0 + 6, 1, sender.Text)
 
+    End Sub
+
+    Private Sub TextBox_Para_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) _
+        Handles TextBox_WaitTime.PreviewKeyDown, TextBox_DriveTime.PreviewKeyDown, TextBox_Repeat.PreviewKeyDown,
+            TextBox_IoParaPulse1.PreviewKeyDown, TextBox_IoParaPulse2.PreviewKeyDown, TextBox_IoParaPulse3.PreviewKeyDown,
+            TextBox_IoParaPulse4.PreviewKeyDown, TextBox_IoParaSpeedH1.PreviewKeyDown, TextBox_IoParaSpeedH2.PreviewKeyDown,
+            TextBox_IoParaSpeedH3.PreviewKeyDown, TextBox_IoParaSpeedH4.PreviewKeyDown, TextBox_IoParaJogSpeed.PreviewKeyDown,
+            TextBox_IoParaSpeedL.PreviewKeyDown, TextBox_IoParaRate.PreviewKeyDown
+        If e.KeyCode <> Keys.Enter Then
+            Exit Sub
+        End If
+
+        write_TextBox_Para(sender, False)
+    End Sub
+
+    Private Sub TextBox_Para_Leave(sender As Object, e As EventArgs) _
+        Handles TextBox_WaitTime.Leave, TextBox_DriveTime.Leave, TextBox_Repeat.Leave,
+            TextBox_IoParaPulse1.Leave, TextBox_IoParaPulse2.Leave, TextBox_IoParaPulse3.Leave,
+            TextBox_IoParaPulse4.Leave, TextBox_IoParaSpeedH1.Leave, TextBox_IoParaSpeedH2.Leave,
+            TextBox_IoParaSpeedH3.Leave, TextBox_IoParaSpeedH4.Leave, TextBox_IoParaJogSpeed.Leave,
+            TextBox_IoParaSpeedL.Leave, TextBox_IoParaRate.Leave
+
+        write_TextBox_Para(sender, True)
+    End Sub
+
+    ''' <summary>
+    ''' As the drive boxes above: a rejected entry is replaced by the cached value and nothing is
+    ''' sent; on leaving, an unchanged value sends nothing. Device, words and parameter number are
+    ''' those of Form1.12 and the CSV load.
+    ''' </summary>
+    Private Sub write_TextBox_Para(box As TextBox, only_changed As Boolean)
+        Dim D_No As Integer
+        Dim D_Size As Integer = 2
+        Dim Pr_No As Integer
+        Dim ok As Boolean
+
+        Select Case box.Name
+            Case "TextBox_WaitTime"
+                D_No = 9 : D_Size = 1 : Pr_No = 5 : ok = chk_Data_1_65535(box.Text)
+            Case "TextBox_DriveTime"
+                D_No = 10 : D_Size = 1 : Pr_No = 6 : ok = chk_Data_0_65535(box.Text)
+            Case "TextBox_Repeat"
+                D_No = 12 : D_Size = 1 : Pr_No = 7 : ok = chk_Data_0_65535(box.Text)
+            Case "TextBox_IoParaPulse1"
+                D_No = 16 : Pr_No = 10 : ok = chk_PosData(box.Text)
+            Case "TextBox_IoParaSpeedH1"
+                D_No = 18 : Pr_No = 11 : ok = chk_SpdData(box.Text)
+            Case "TextBox_IoParaPulse2"
+                D_No = 20 : Pr_No = 12 : ok = chk_PosData(box.Text)
+            Case "TextBox_IoParaSpeedH2"
+                D_No = 22 : Pr_No = 13 : ok = chk_SpdData(box.Text)
+            Case "TextBox_IoParaPulse3"
+                D_No = 24 : Pr_No = 14 : ok = chk_PosData(box.Text)
+            Case "TextBox_IoParaSpeedH3"
+                D_No = 26 : Pr_No = 15 : ok = chk_SpdData(box.Text)
+            Case "TextBox_IoParaPulse4"
+                D_No = 28 : Pr_No = 16 : ok = chk_PosData(box.Text)
+            Case "TextBox_IoParaSpeedH4"
+                D_No = 30 : Pr_No = 17 : ok = chk_SpdData(box.Text)
+            Case "TextBox_IoParaJogSpeed"
+                D_No = 32 : Pr_No = 18 : ok = chk_SpdData(box.Text)
+            Case "TextBox_IoParaSpeedL"
+                D_No = 34 : Pr_No = 19 : ok = chk_SpdData(box.Text)
+            Case "TextBox_IoParaRate"
+                D_No = 36 : D_Size = 1 : Pr_No = 20 : ok = chk_RateData(box.Text)
+        End Select
+
+        If ok = False Then
+            box.Text = C1650_ParaData(Pr_No).ToString
+            Exit Sub
+        End If
+        If only_changed AndAlso C1650_ParaData(Pr_No) = Convert.ToInt32(box.Text) Then
+            Exit Sub
+        End If
+
+        req_update_C1650_ParaNo = Pr_No
+        CmdAct_WriteWordDevice_StrData(D_No, D_Size, box.Text)
     End Sub
 
     ''' <summary>

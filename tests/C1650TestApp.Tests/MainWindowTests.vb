@@ -74,6 +74,54 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub ButtonsOfBothTabsSetTheirBitWhileHeld()
+        Connect()
+        HoldAndRelease(form.Button_DriveStop, 6)
+        ClickTab(form.TabControl1, form.TabPage2)
+        HoldAndRelease(form.Button_ExtIn_Idx1, 16)
+    End Sub
+
+    Private Sub HoldAndRelease(button As Button, bit As Integer)
+        ClickAt(button, "mousedown 1")
+        WaitFor(Function() controller.M(bit))
+        Thread.Sleep(1000)
+        Assert.True(controller.M(bit))
+        Xdo("mouseup 1")
+        WaitFor(Function() Not controller.M(bit))
+    End Sub
+
+    <Fact>
+    Public Sub ParameterBoxesOfBothTabsReachTheControllerAndBadEntriesArePutBack()
+        Connect()
+        EnterLeaveAndBadEntry(form.TextBox_WaitTime, 9, form.TextBox_Repeat)
+        ClickTab(form.TabControl1, form.TabPage2)
+        EnterLeaveAndBadEntry(form.TextBox_IoParaSpeedH2, 22, form.TextBox_IoParaPulse2)
+    End Sub
+
+    Private Sub EnterLeaveAndBadEntry(box As TextBox, device As Integer, other As TextBox)
+        Dim before = controller.D(device)
+        EnterText(box, "0", "Return")
+        WaitFor(Function() box.Text = before.ToString())
+        ClickInto(other)
+        Thread.Sleep(1000)
+        Assert.Equal(before, controller.D(device))
+        EnterText(box, "300", "Return")
+        WaitFor(Function() controller.D(device) = 300)
+        EnterText(box, "400")
+        ClickInto(other)
+        WaitFor(Function() controller.D(device) = 400)
+    End Sub
+
+    <Fact>
+    Public Sub DriveInfoShowsTrapezoidAndTriangleMoves()
+        Connect()
+        controller.SetLong(0, 2000)
+        WaitFor(Function() form.Label_InfoTriangle.Text = "＜台形駆動＞" AndAlso form.TextBox_MaxSpd.Text = "2000.0" AndAlso form.TextBox_AccTime.Text = "0.180000" AndAlso form.TextBox_MovTime.Text = "1.162000" AndAlso form.TextBox_AccPls.Text = "198.0")
+        controller.SetLong(0, 100)
+        WaitFor(Function() form.Label_InfoTriangle.Text = "＜三角駆動＞" AndAlso form.TextBox_MaxSpd.Text = "1019.8" AndAlso form.TextBox_AccTime.Text = "0.081980")
+    End Sub
+
+    <Fact>
     Public Sub OptionCheckBoxSetsAndClearsItsBit()
         Connect()
         ClickAt(form.CheckBox_M31)
@@ -85,7 +133,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub CsvSaveWritesPr10ToPr20AndLoadWritesTheEditedValues()
         Connect()
-        Run(Sub() form.TabControl1.SelectedTab = form.TabPage2)
+        ClickTab(form.TabControl1, form.TabPage2)
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
         Dim sjis = Text.Encoding.GetEncoding("shift_jis")
         Post(Sub() form.Button_IoParaWriteCsvFile.PerformClick())

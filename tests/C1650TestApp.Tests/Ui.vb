@@ -7,6 +7,7 @@ Imports System.Threading
 ''' work, wait for what a window shows, and use the windows with real X input (xdotool).
 ''' </summary>
 Friend Module Ui
+    Const Click As String = "mousedown 1 sleep 0.3 mouseup 1"
     Private ReadOnly host As Form = StartHost()
 
     Private Function StartHost() As Form
@@ -83,10 +84,19 @@ Friend Module Ui
             End Sub)
     End Sub
 
-    ''' <summary>Real X input on the middle of the control: "click 1", "mousedown 1", ….</summary>
-    Sub ClickAt(c As Control, Optional action As String = "click 1")
+    ''' <summary>
+    ''' Real X input on the middle of the control: a click held for 0.3 s as a person's (a quicker
+    ''' one can end inside a handler that waits for the port), "mousedown 1", ….
+    ''' </summary>
+    Sub ClickAt(c As Control, Optional action As String = Click)
         Dim p As Point = Run(Function() c.PointToScreen(New Point(c.Width \ 2, c.Height \ 2)))
         Xdo($"mousemove {p.X} {p.Y} {action}")
+    End Sub
+
+    Sub ClickTab(tabs As TabControl, page As TabPage)
+        Dim r As Rectangle = Run(Function() tabs.RectangleToScreen(tabs.GetTabRect(tabs.TabPages.IndexOf(page))))
+        Xdo($"mousemove {r.X + r.Width \ 2} {r.Y + r.Height \ 2} {Click}")
+        WaitFor(Function() tabs.SelectedTab Is page)
     End Sub
 
     Sub Xdo(args As String)
