@@ -559,7 +559,9 @@ Partial Public Class Form1
                 Else
                     If f_timer_work_end = 2 Then
                         If flg_open_tornenex_dlg = False Then
-                            Open_TornenexDialog()
+                            ' Opened after this tick: the dialog is modal, and Mono does not tick
+                            ' a timer again while its tick is still running, so polling would stop.
+                            BeginInvoke(New MethodInvoker(AddressOf Open_TornenexDialog))
                             Exit Sub
                         End If
 

@@ -1,9 +1,10 @@
 ''' <summary>
 ''' Stand-in for the C1650 stepping-motor controller (not the real device). It sits on the device
 ''' end of the stand-in serial line and answers the program's main protocol (MC protocol, format 4,
-''' ASCII, 4C frame) from its own D and M memory, and after "1612" the binary maintenance protocol.
-''' As a plain controller it keeps the command-bit lamps, moves the position on the move bits and
-''' lights the emulated input lamps. Start: C1650Controller.exe DEVICE_PATH
+''' ASCII, 4C frame) from its own D and M memory, and after "1612" the binary maintenance protocol:
+''' parameters, status, EEPROM, and a firmware update into its own ROM image. As a plain controller
+''' it keeps the command-bit lamps, moves the position on the move bits and lights the emulated
+''' input lamps. Start: C1650Controller.exe DEVICE_PATH [--maintenance]
 ''' </summary>
 Public Class Controller
     Implements IDisposable
@@ -13,6 +14,18 @@ Public Class Controller
     Public ReadOnly M(1023) As Boolean
     ''' <summary>Set by "1612": from then on only maintenance packets are answered.</summary>
     Public Maintenance As Boolean
+    ''' <summary>Parameters saved by 0Ah (Nothing: cleared), and the values of 85h and 86h.</summary>
+    Public Eeprom As Integer()
+    Public PulseWidth As Integer
+    Public OpFunction As Integer
+    ''' <summary>The ROM image the firmware update writes, and where it starts.</summary>
+    Public ReadOnly Rom(&HFFFF) As Byte
+    Public Const RomStart As Integer = &H1000
+    Private Const BlockSize As Integer = 128
+    Private updating As Boolean
+    Private received As Integer
+    ''' <summary>Parameters 8, 9 and 21 up, which have no D register.</summary>
+    Private ReadOnly otherParameter(31) As Integer
 
     Private ReadOnly line As FileStream
     Private ReadOnly server As Thread
@@ -21,9 +34,10 @@ Public Class Controller
     Private inFrame As Boolean
     Private monitor As String
     Private ReadOnly lastCommand(15) As Boolean
+    Private ReadOnly packet As New List(Of Byte)
 
     Public Shared Sub Main(args As String())
-        Dim c As New Controller(args(0))
+        Dim c As New Controller(args(0)) With {.Maintenance = args.Contains("--maintenance")}
         Thread.Sleep(Timeout.Infinite)
     End Sub
 
@@ -37,6 +51,9 @@ Public Class Controller
             SetLong(16 + (pr - 10) * 2, If(pr Mod 2 = 0, (pr - 9) * 1000, 3000))
         Next
         D(36) = 100
+        ' DIP switch, drive status, FPGA version, drive times (UInt32 pairs, quarter units).
+        D(63) = &H81 : D(72) = &H80 : D(73) = &H102
+        SetLong(74, 1000) : SetLong(76, 200) : SetLong(78, 240)
         ' The line end is set to return from a read after 0.1 s without data, so Dispose can stop
         ' the server.
         line = New FileStream(devicePath, FileMode.Open, FileAccess.ReadWrite, FileShare.ReadWrite, 1)
@@ -63,8 +80,10 @@ Public Class Controller
         Dim buffer(255) As Byte
         Do Until stopping
             Dim n = line.Read(buffer, 0, buffer.Length)
+            ' A pause on the line ends whatever part of a maintenance packet came before it.
+            If n = 0 Then packet.Clear()
             For i = 0 To n - 1
-                Take(buffer(i))
+                If Maintenance Then TakePacket(buffer(i)) Else Take(buffer(i))
             Next
         Loop
     End Sub
@@ -89,7 +108,7 @@ Public Class Controller
     End Sub
 
     Private Sub Answer(request As String)
-        If Maintenance OrElse request.Length < 26 Then Return
+        If request.Length < 26 Then Return
         Dim header = request.Substring(0, 16)
         Dim body = request.Substring(16, request.Length - 18)
         Dim sum = request.Substring(0, request.Length - 2).Sum(Function(c) AscW(c)) And &HFF
@@ -221,6 +240,116 @@ Public Class Controller
         For n = 0 To 6
             M(64 + n) = M(39) AndAlso M(24 + n)
         Next
+    End Sub
+
+    ''' <summary>A maintenance packet: length, address, command, data, sum of the bytes before it.</summary>
+    Private Sub TakePacket(b As Byte)
+        packet.Add(b)
+        If packet.Count < packet(0) Then Return
+        Dim p = packet.ToArray()
+        packet.Clear()
+        If p.Length < 4 OrElse (p.Take(p.Length - 1).Sum(Function(x) CInt(x)) And &HFF) <> p(p.Length - 1) Then Return
+        Dim data = AnswerPacket(p(2), p.Skip(3).Take(p.Length - 4).ToArray())
+        Dim status = If(data Is Nothing, &H20, 0) Or If(M(72), 1, 0) Or If(M(79), 8, 0) Or If(updating, &H40, 0)
+        Dim reply = {CByte(0), p(1), CByte(status)}.Concat(If(data, {})).Concat({CByte(0)}).ToArray()
+        reply(0) = CByte(reply.Length)
+        reply(reply.Length - 1) = CByte(reply.Take(reply.Length - 1).Sum(Function(x) CInt(x)) And &HFF)
+        Send(reply)
+        ' 01h (reboot), 0Eh and the end of an update go back to the main protocol.
+        If {&H1, &HE, &HEE}.Contains(p(2)) Then Maintenance = False
+    End Sub
+
+    ''' <summary>Carries out a maintenance command; gives the reply's data, Nothing when refused.</summary>
+    Private Function AnswerPacket(command As Byte, data As Byte()) As Byte()
+        Select Case command
+            Case &H1, &HE, &HF, &H88
+                Return {}
+            Case &H2
+                Return {Inputs()}
+            Case &H4
+                Return Text.Encoding.ASCII.GetBytes($"STAND-IN{vbCr}C1650{vbCr}MIDANO{vbCr}Ver {D(60)}.00")
+            Case &H5
+                Return Words(D(60), D(62), D(63))
+            Case &HA
+                Eeprom = If(data(0) = &HFF, Nothing, Enumerable.Range(0, 32).Select(AddressOf GetParameter).ToArray())
+                Return {}
+            Case &H85
+                PulseWidth = data(0)
+                Return {}
+            Case &H86
+                OpFunction = BitConverter.ToInt32(data, 0)
+                Return {}
+            Case &H3F
+                For k = 0 To data(1) - 1
+                    SetParameter(data(0) + k, BitConverter.ToInt32(data, 2 + k * 4))
+                Next
+                Return {}
+            Case &H4F
+                Return {CByte(0), data(1)}.Concat(Enumerable.Range(data(0), data(1)).SelectMany(Function(n) BitConverter.GetBytes(GetParameter(n)))).ToArray()
+            Case &HE2
+                Dim r(59) As Byte
+                r(0) = Inputs() : r(1) = CByte(D(63)) : r(2) = CByte(D(62) And &HFF) : r(4) = CByte(D(72))
+                For k = 0 To 2
+                    BitConverter.GetBytes(GetLong(64 + k * 2)).CopyTo(r, 8 + k * 4)
+                    BitConverter.GetBytes(GetLong(74 + k * 2)).CopyTo(r, 42 + k * 4)
+                Next
+                BitConverter.GetBytes(CShort(D(73))).CopyTo(r, 26)
+                BitConverter.GetBytes(GetLong(70)).CopyTo(r, 38)
+                Return r
+            Case &HEA
+                Return BitConverter.GetBytes(GetLong(64))
+            Case &HE9
+                Return {CByte(BlockSize)}.Concat(BitConverter.GetBytes(Rom.Length)).Concat(BitConverter.GetBytes(RomStart)).ToArray()
+            Case &HE8
+                Return {CByte(If(updating, 1, 0))}
+            Case &HEB
+                updating = True
+                received = 0
+                For k = 0 To Rom.Length - 1
+                    Rom(k) = &HFF
+                Next
+                Return {}
+            Case &HEC, &HED
+                Dim fits = updating AndAlso received + data.Length <= Rom.Length
+                If fits Then
+                    data.CopyTo(Rom, received)
+                    received += data.Length
+                End If
+                Return {CByte(If(fits, 0, 1))}.Concat(BitConverter.GetBytes(received)).ToArray()
+            Case &HEE
+                Dim sum = Rom.Sum(Function(x) CLng(x))
+                updating = False
+                Return {CByte(If(sum = BitConverter.ToUInt32(data, 0), 0, 1))}.Concat(BitConverter.GetBytes(CUInt(sum))).ToArray()
+        End Select
+        Return Nothing
+    End Function
+
+    ''' <summary>The input byte of 02h and E2h: BUSY, START, HOME, STOP, M0-M2, OP from M72 and M64-M70.</summary>
+    Private Function Inputs() As Byte
+        Dim bits = {M(72), M(64), M(69), M(70), M(65), M(66), M(67), M(68)}
+        Return CByte(Enumerable.Range(0, 8).Where(Function(k) bits(k)).Sum(Function(k) 1 << k))
+    End Function
+
+    Private Shared Function Words(ParamArray values As Integer()) As Byte()
+        Return values.SelectMany(Function(v) BitConverter.GetBytes(CUShort(v))).ToArray()
+    End Function
+
+    ''' <summary>Parameter n's D register (-1: none) and its width; Pr n is the same value as there.</summary>
+    Private Shared ReadOnly ParameterDevice As Integer() = {0, 2, 4, 6, 8, 9, 10, 12, -1, -1, 16, 18, 20, 22, 24, 26, 28, 30, 32, 34, 36}
+
+    Public Function GetParameter(n As Integer) As Integer
+        If n > 20 OrElse ParameterDevice(n) < 0 Then Return otherParameter(n)
+        Return If(n < 3 OrElse (n >= 10 AndAlso n < 20), GetLong(ParameterDevice(n)), D(ParameterDevice(n)))
+    End Function
+
+    Private Sub SetParameter(n As Integer, value As Integer)
+        If n > 20 OrElse ParameterDevice(n) < 0 Then
+            otherParameter(n) = value
+        ElseIf n < 3 OrElse (n >= 10 AndAlso n < 20) Then
+            SetLong(ParameterDevice(n), value)
+        Else
+            D(ParameterDevice(n)) = value And &HFFFF
+        End If
     End Sub
 
     Private Sub Move(position As Integer)

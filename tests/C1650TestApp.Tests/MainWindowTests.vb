@@ -134,10 +134,9 @@ Public Class MainWindowTests
     Public Sub CsvSaveWritesPr10ToPr20AndLoadWritesTheEditedValues()
         Connect()
         ClickTab(form.TabControl1, form.TabPage2)
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
+        Dim path = NewTempPath(".csv")
         Dim sjis = Text.Encoding.GetEncoding("shift_jis")
-        Post(Sub() form.Button_IoParaWriteCsvFile.PerformClick())
-        AnswerFileDialog(path)
+        ChooseFile(form.Button_IoParaWriteCsvFile, path)
         WaitFor(Function() IO.File.Exists(path))
         Dim lines = IO.File.ReadAllLines(path, sjis)
         Assert.Equal(13, lines.Length)
@@ -149,8 +148,7 @@ Public Class MainWindowTests
         lines(2) = "Pr10,edited,4321"
         lines(12) = "Pr20,edited,2000"
         IO.File.WriteAllLines(path, lines, sjis)
-        Post(Sub() form.Button_IoParaReadCsvFile.PerformClick())
-        AnswerFileDialog(path)
+        ChooseFile(form.Button_IoParaReadCsvFile, path)
         WaitFor(Function() controller.GetLong(16) = 4321)
         Run(Sub() Assert.Equal("100", form.TextBox_IoParaRate.Text))
         Assert.Equal(100, controller.D(36))

@@ -1,3 +1,5 @@
+Imports System.Reflection
+Imports System.Runtime.CompilerServices
 Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -39,12 +41,12 @@ Friend Module Ui
     End Sub
 
     ''' <summary>Waits until f, run on the window thread, gives something other than Nothing or False.</summary>
-    Function WaitFor(Of T)(f As Func(Of T), Optional seconds As Integer = 15) As T
+    Function WaitFor(Of T)(f As Func(Of T), Optional seconds As Integer = 15, <CallerFilePath> Optional file As String = "", <CallerLineNumber> Optional line As Integer = 0) As T
         Dim limit = DateTime.Now.AddSeconds(seconds)
         Do
             Dim r As T = Run(f)
             If r IsNot Nothing AndAlso Not r.Equals(False) Then Return r
-            If DateTime.Now > limit Then Throw New TimeoutException("the window never showed it")
+            If DateTime.Now > limit Then Throw New TimeoutException($"the window never showed it ({IO.Path.GetFileName(file)} line {line})")
             Thread.Sleep(50)
         Loop
     End Function
@@ -75,13 +77,41 @@ Friend Module Ui
         WaitFor(Function() Not dlg.Visible)
     End Sub
 
-    ''' <summary>Types the path into Mono's open or save dialog and accepts it.</summary>
-    Sub AnswerFileDialog(path As String)
-        Dim dlg = WaitFor(Function() Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "DialogForm"))
+    ''' <summary>A visible window of one of Mono's own dialog classes, by its class name.</summary>
+    Function OpenFormNamed(typeName As String) As Form
+        Return WaitFor(Function() Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = typeName))
+    End Function
+
+    Function NewTempPath(extension As String) As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & extension)
+    End Function
+
+    ''' <summary>Presses the button, types the path into Mono's open or save dialog it shows and accepts it.</summary>
+    Sub ChooseFile(button As Button, path As String)
+        Post(Sub() button.PerformClick())
+        Dim dlg = OpenFormNamed("DialogForm")
         Run(Sub()
                 dlg.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = path
                 CType(dlg.AcceptButton, Button).PerformClick()
             End Sub)
+        WaitFor(Function() Not dlg.Visible)
+    End Sub
+
+    ''' <summary>Answers the message box the program shows, and gives its text.</summary>
+    Function AnswerMessageBox(Optional result As DialogResult = DialogResult.OK) As String
+        Dim box = OpenFormNamed("MessageBoxForm")
+        Return Run(Function()
+                       box.DialogResult = result
+                       Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+                   End Function)
+    End Function
+
+    ''' <summary>
+    ''' Raises an event of a control that the window keeps hidden ("OnClick", "OnDragDrop", …), as
+    ''' input would: without waiting, since its handler may show a modal dialog.
+    ''' </summary>
+    Sub Raise(c As Control, onEvent As String, e As EventArgs)
+        Post(Sub() GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e}))
     End Sub
 
     ''' <summary>
@@ -123,11 +153,13 @@ Friend Module Ui
         If key IsNot Nothing Then Xdo("key " & key)
     End Sub
 
+    ''' <summary>Closes the windows newest first, one at a time, so that each modal loop can end.</summary>
     Sub CloseAll()
-        Run(Sub()
-                For Each f In Application.OpenForms.OfType(Of Form)().Reverse().ToList()
-                    f.Close()
-                Next
-            End Sub)
+        For i = 1 To 20
+            Dim f = Run(Function() Application.OpenForms.OfType(Of Form)().LastOrDefault(Function(o) o IsNot host))
+            If f Is Nothing Then Exit For
+            Run(Sub() f.Close())
+            Thread.Sleep(200)
+        Next
     End Sub
 End Module
