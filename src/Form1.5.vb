@@ -13,7 +13,12 @@ Partial Public Class Form1
     ''' Sets or clears the M bit named by the box. Action_DeviceM detaches it while it mirrors the
     ''' controller's bits.
     ''' </summary>
-    Private Sub CheckBox_Mxx_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_Emulate_Start.CheckedChanged, CheckBox_Emulate_M0.CheckedChanged, CheckBox_Emulate_M1.CheckedChanged, CheckBox_Emulate_M2.CheckedChanged, CheckBox_Emulate_Op.CheckedChanged, CheckBox_Emulate_Home.CheckedChanged, CheckBox_Emulate_Stop.CheckedChanged, CheckBox_M31.CheckedChanged, CheckBox_M32.CheckedChanged, CheckBox_M33.CheckedChanged, CheckBox_M34.CheckedChanged, CheckBox_M35.CheckedChanged, CheckBox_M36.CheckedChanged, CheckBox_M37.CheckedChanged, CheckBox_InputEmulate.CheckedChanged
+    Private Sub CheckBox_Mxx_CheckedChanged(sender As System.Object, e As System.EventArgs) _
+        Handles CheckBox_Emulate_Start.CheckedChanged, CheckBox_Emulate_M0.CheckedChanged, CheckBox_Emulate_M1.CheckedChanged, _
+            CheckBox_Emulate_M2.CheckedChanged, CheckBox_Emulate_Op.CheckedChanged, CheckBox_Emulate_Home.CheckedChanged, _
+            CheckBox_Emulate_Stop.CheckedChanged, CheckBox_M31.CheckedChanged, CheckBox_M32.CheckedChanged, _
+            CheckBox_M33.CheckedChanged, CheckBox_M34.CheckedChanged, CheckBox_M35.CheckedChanged, CheckBox_M36.CheckedChanged, _
+            CheckBox_M37.CheckedChanged, CheckBox_InputEmulate.CheckedChanged
         CheckBox_DeviceM_CheckedChanged(sender, e)
     End Sub
 End Class
