@@ -49,7 +49,9 @@ Partial Public Class Form1
         ' Set before Close so a RunWorkerCompleted still pending returns without touching
         ' controls.
         f_com_work = -1
-        Me.Close()
+        ' Closed after this click: the maintenance dialog's modal loop is still running under it,
+        ' and under Mono the program then never sees its main form close.
+        BeginInvoke(New MethodInvoker(AddressOf Me.Close))
     End Sub
 
 

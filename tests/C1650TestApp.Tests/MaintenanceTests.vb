@@ -10,8 +10,8 @@ Public Class MaintenanceTests
     Private dialog As TornenexOperatingDialog
 
     ''' <summary>The main protocol gets no answer, polling tries the maintenance one and opens the dialog.</summary>
-    Private Sub OpenMaintenance()
-        form = StartForm1("/dev/ttyUSB0")
+    Private Sub OpenMaintenance(Optional start As Action = Nothing)
+        form = StartForm1("/dev/ttyUSB0", start)
         dialog = OpenForm(Of TornenexOperatingDialog)()
         WaitFor(Function() dialog.TextBox_Rsp04h_2.Text = "C1650 Ver 2.00")
     End Sub
@@ -84,14 +84,16 @@ Public Class MaintenanceTests
 
     <Fact>
     Public Sub ClosingTheDialogReturnsToTheMainProtocolAndCloseAppEndsTheProgram()
-        OpenMaintenance()
+        Dim program As Thread = Nothing
+        OpenMaintenance(Sub() program = StartProgram())
         ClickAt(dialog.Button_CloseDialog)
         WaitUntilMainProtocol()
         controller.Maintenance = True
         Dim first = dialog
         dialog = WaitFor(Function() Application.OpenForms.OfType(Of TornenexOperatingDialog)().FirstOrDefault(Function(f) f.Visible AndAlso f IsNot first))
         ClickAt(dialog.Button_CloseApp)
-        WaitFor(Function() form.IsDisposed)
+        Assert.True(program.Join(TimeSpan.FromSeconds(15)), "the program's run did not end")
+        WaitFor(Function() Not controller.Maintenance)
     End Sub
 
     <Fact>

@@ -5,27 +5,43 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' One thread runs every window of the tests, as the program's own thread would; tests hand it
-''' work, wait for what a window shows, and use the windows with real X input (xdotool).
+''' One thread runs the windows of the tests, as the program's own thread would (StartProgram runs
+''' the program's own start on another); tests hand it work, wait for what a window shows, and use
+''' the windows with real X input (xdotool).
 ''' </summary>
 Friend Module Ui
     Const Click As String = "mousedown 1 sleep 0.3 mouseup 1"
-    Private ReadOnly host As Form = StartHost()
+    Private host As Form
+    Private ReadOnly windowThread As Thread = StartHost(AddressOf Application.Run)
 
-    Private Function StartHost() As Form
+    ''' <summary>Starts a window thread that makes the host the tests hand work to, then runs the loop given.</summary>
+    Private Function StartHost(runLoop As Action) As Thread
         Dim made As Form = Nothing
         Dim ready As New ManualResetEventSlim()
         Dim t As New Thread(Sub()
                                 made = New Form()
                                 Dim h = made.Handle
                                 ready.Set()
-                                Application.Run()
+                                runLoop()
                             End Sub)
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         ready.Wait()
-        Return made
+        host = made
+        Return t
+    End Function
+
+    ''' <summary>
+    ''' Runs the program's own start, My.MyApplication, on a window thread of its own as its main
+    ''' thread would; the tests hand their work to that thread until the run ends. Gives the thread.
+    ''' </summary>
+    Function StartProgram() As Thread
+        Dim previous = host
+        Return StartHost(Sub()
+                             Call New C1650TestApp.My.MyApplication().Run({})
+                             host = previous
+                         End Sub)
     End Function
 
     Function Run(Of T)(f As Func(Of T)) As T
@@ -56,13 +72,13 @@ Friend Module Ui
     End Function
 
     ''' <summary>
-    ''' Shows Form1 and answers its start-up dialog with the port named (Nothing: the last entry of
-    ''' the list, no port).
+    ''' Shows Form1, or calls the start given, and answers its start-up dialog with the port named
+    ''' (Nothing: the last entry of the list, no port).
     ''' </summary>
-    Function StartForm1(Optional port As String = Nothing) As Form1
-        Dim form As Form1 = Run(Function() New Form1())
-        Post(Sub() form.Show())
+    Function StartForm1(Optional port As String = Nothing, Optional start As Action = Nothing) As Form1
+        If start Is Nothing Then Post(Sub() Call New Form1().Show()) Else start()
         AnswerStartupDialog(port)
+        Dim form = OpenForm(Of Form1)()
         ' The start-up fixes the window's size last.
         WaitFor(Function() form.MaximumSize = New Size(720, 540))
         Return form
