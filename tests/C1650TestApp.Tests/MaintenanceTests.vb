@@ -84,15 +84,15 @@ Public Class MaintenanceTests
 
     <Fact>
     Public Sub ClosingTheDialogReturnsToTheMainProtocolAndCloseAppEndsTheProgram()
-        Dim program As Thread = Nothing
-        OpenMaintenance(Sub() program = StartProgram())
+        Dim ended As ManualResetEventSlim = Nothing
+        OpenMaintenance(Sub() ended = StartProgram())
         ClickAt(dialog.Button_CloseDialog)
         WaitUntilMainProtocol()
         controller.Maintenance = True
         Dim first = dialog
         dialog = WaitFor(Function() Application.OpenForms.OfType(Of TornenexOperatingDialog)().FirstOrDefault(Function(f) f.Visible AndAlso f IsNot first))
         ClickAt(dialog.Button_CloseApp)
-        Assert.True(program.Join(TimeSpan.FromSeconds(15)), "the program's run did not end")
+        Assert.True(ended.Wait(TimeSpan.FromSeconds(15)), "the program's run did not end")
         WaitFor(Function() Not controller.Maintenance)
     End Sub
 

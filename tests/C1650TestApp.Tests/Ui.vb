@@ -5,43 +5,57 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' One thread runs the windows of the tests, as the program's own thread would (StartProgram runs
-''' the program's own start on another); tests hand it work, wait for what a window shows, and use
-''' the windows with real X input (xdotool).
+''' One thread runs the windows of the tests, as the program's own thread would, and in between the
+''' program's own start when StartProgram hands it over; tests hand it work, wait for what a window
+''' shows, and use the windows with real X input (xdotool).
 ''' </summary>
 Friend Module Ui
     Const Click As String = "mousedown 1 sleep 0.3 mouseup 1"
     Private host As Form
-    Private ReadOnly windowThread As Thread = StartHost(AddressOf Application.Run)
+    Private programRuns As Collections.Concurrent.ConcurrentQueue(Of Action)
+    Private ReadOnly windowThread As Thread = StartHost()
 
-    ''' <summary>Starts a window thread that makes the host the tests hand work to, then runs the loop given.</summary>
-    Private Function StartHost(runLoop As Action) As Thread
+    ''' <summary>
+    ''' Starts the window thread with its host, the form the tests hand work to. One thread only: under
+    ''' Mono the BackgroundWorker events of every thread run on the first that made a window.
+    ''' </summary>
+    Private Function StartHost() As Thread
         Dim made As Form = Nothing
+        Dim runs As New Collections.Concurrent.ConcurrentQueue(Of Action)()
         Dim ready As New ManualResetEventSlim()
         Dim t As New Thread(Sub()
                                 made = New Form()
                                 Dim h = made.Handle
                                 ready.Set()
-                                runLoop()
+                                Dim run As Action = Nothing
+                                Do
+                                    ' Under Mono a run that ends takes the context the workers report through.
+                                    SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                                    Application.Run()
+                                    If runs.TryDequeue(run) Then run()
+                                Loop
                             End Sub)
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         ready.Wait()
         host = made
+        programRuns = runs
         Return t
     End Function
 
     ''' <summary>
-    ''' Runs the program's own start, My.MyApplication, on a window thread of its own as its main
-    ''' thread would; the tests hand their work to that thread until the run ends. Gives the thread.
+    ''' Ends the tests' loop and runs the program's own start, My.MyApplication, on the window thread
+    ''' in its place, as its main thread would. Gives what is set when the run ends.
     ''' </summary>
-    Function StartProgram() As Thread
-        Dim previous = host
-        Return StartHost(Sub()
-                             Call New C1650TestApp.My.MyApplication().Run({})
-                             host = previous
-                         End Sub)
+    Function StartProgram() As ManualResetEventSlim
+        Dim ended As New ManualResetEventSlim()
+        programRuns.Enqueue(Sub()
+                                Call New C1650TestApp.My.MyApplication().Run({})
+                                ended.Set()
+                            End Sub)
+        Post(AddressOf Application.ExitThread)
+        Return ended
     End Function
 
     Function Run(Of T)(f As Func(Of T)) As T
