@@ -11,17 +11,16 @@ Imports System.Threading
 ''' </summary>
 Friend Module Ui
     Const Click As String = "mousedown 1 sleep 0.3 mouseup 1"
-    Private host As Form
-    Private programRuns As Collections.Concurrent.ConcurrentQueue(Of Action)
-    Private ReadOnly windowThread As Thread = StartHost()
+    Private ReadOnly programRuns As New Collections.Concurrent.ConcurrentQueue(Of Action)
+    Private ReadOnly host As Form = StartHost(programRuns)
 
     ''' <summary>
-    ''' Starts the window thread with its host, the form the tests hand work to. One thread only: under
-    ''' Mono the BackgroundWorker events of every thread run on the first that made a window.
+    ''' Starts the window thread, which runs the runs queued between its loops, and gives its host, the
+    ''' form the tests hand work to. One thread only: under Mono the BackgroundWorker events of every
+    ''' thread run on the first that made a window.
     ''' </summary>
-    Private Function StartHost() As Thread
+    Private Function StartHost(runs As Collections.Concurrent.ConcurrentQueue(Of Action)) As Form
         Dim made As Form = Nothing
-        Dim runs As New Collections.Concurrent.ConcurrentQueue(Of Action)()
         Dim ready As New ManualResetEventSlim()
         Dim t As New Thread(Sub()
                                 made = New Form()
@@ -39,9 +38,7 @@ Friend Module Ui
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         ready.Wait()
-        host = made
-        programRuns = runs
-        Return t
+        Return made
     End Function
 
     ''' <summary>
