@@ -386,13 +386,13 @@ Partial Public Class Form1
                     size_str &= Chr(CmdBuff(36))
 
                     If device_code = "0001" Then
-                        ' Reply data starts at index 17 with 5 bytes after it, so 64 data
-                        ' characters give 17+64+5 = 86.
-                        If McRcvCnt = 86 Then
+                        ' Reply data starts at index 17 with 5 bytes after it, so the 128 data
+                        ' characters asked for give 17+128+5 = 150.
+                        If McRcvCnt = 150 Then
                             Dim dataidx As UInt16 = 17
-                            Dim data_array(63) As Byte
+                            Dim data_array(127) As Byte
 
-                            For Idx As UInt16 = 0 To 63
+                            For Idx As UInt16 = 0 To 127
                                 data_array(Idx) = RspBuff(dataidx + Idx)
                             Next
                             update_All_M(data_array)
@@ -475,9 +475,9 @@ Partial Public Class Form1
                         req_update_C1650_ParaNo = -1
                     ElseIf McRcvCnt = 118 Then
                         Dim dataidx As UInt16 = 17
-                        Dim data_array(199) As Byte
+                        Dim data_array(100) As Byte
 
-                        For Idx As UInt16 = 0 To 199
+                        For Idx As UInt16 = 0 To 100
                             data_array(Idx) = RspBuff(dataidx + Idx)
                         Next
                         update_RunMonitor_Device(data_array)

@@ -34,7 +34,7 @@ Partial Public Class Form1
             bit_String = "1"
         End If
 
-        Dim send_data(100) As Byte
+        Dim send_data(20 + device_size - 1) As Byte
 
         Dim send_data_num_計 As UShort
 

@@ -80,7 +80,7 @@ Partial Public Class Form1
         c8_mc = "M*"        'デバイスコード
         c10_mc = (0).ToString("D6")                   '先頭デバイスコード
         ' The point count is the button array length in four hex digits, so 128 buttons give
-        ' "0080". update_All_M only takes the first 64 of them.
+        ' "0080".
         c14_mc = (Button_DeviceM.Length).ToString("X4")   '点数
 
         'C4
@@ -108,11 +108,11 @@ Partial Public Class Form1
         Dim searchcnt As Integer
 
         '----------------------------------
-        ' M0 ～ M63まで取り込み
+        ' M0 ～ M127まで取り込み
         '----------------------------------
-        For searchcnt = 0 To 63
+        For searchcnt = 0 To 127
             ' Any byte other than ASCII "0" counts as set, so a non-digit byte also turns the bit
-            ' on. rcvbuff must hold at least 64 bytes or indexing throws.
+            ' on. rcvbuff must hold at least 128 bytes or indexing throws.
             If rcvbuff(searchcnt) <> &H30 Then
                 DeviceM(searchcnt) = 1
             Else
@@ -120,8 +120,6 @@ Partial Public Class Form1
             End If
         Next
 
-        ' Only DeviceM 0 to 63 were refreshed above. Entries 64 to 127 keep the values they
-        ' already had, but Action_DeviceM still redraws them.
         Action_DeviceM()
 
     End Sub

@@ -686,6 +686,13 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
+            ' An exchange that failed after the tick claimed the port gives it back, so polling
+            ' goes on.
+            If f_timer_work > 0 Then
+                f_timer_work = 0
+                f_com_work = 0
+                Timer1.Enabled = True
+            End If
         End Try
 
     End Sub
@@ -864,6 +871,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub GetTornenexLog()
+        ' A log still being built keeps its worker; a second request is dropped.
+        If BackgroundWorker_LogCreate.IsBusy Then
+            Exit Sub
+        End If
         If f_timer_work > 0 Then
             BackgroundWorker1.CancelAsync() 'クエリを止める
         End If

@@ -695,7 +695,10 @@ Partial Public Class Form1
 
             tornenex_start(&HA, CByte(&H41))
         Else
-
+            If (f_timer_work = 0) Then
+                Timer1.Enabled = True
+            End If
+            f_com_work = 0
             Exit Sub
         End If
     End Sub

@@ -748,12 +748,12 @@ Partial Public Class Form1
                         End If
 
                     Case &HC
-                        ' Only the displayed per-ramp pulses double here. The trapezoid test uses
-                        ' dataAccPulse, which doubles together with the ramp time only on the
-                        ' trapezoid branch.
+                        ' Ramp pulses double in this mode, so a trapezoid needs more than twice
+                        ' dataAccPulse; dataAccPulse itself doubles together with the ramp time
+                        ' only on the trapezoid branch.
                         dataAccDecPulse *= 2
 
-                        If dataPulse > dataAccPulse Then
+                        If dataPulse > dataAccPulse * 2 Then
                             '台形駆動の場合
                             dispStr_InfoTriangle = "＜台形駆動＞"
                             dataDeltaSpeed = 2 * dataDeltaSpeed

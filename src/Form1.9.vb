@@ -151,9 +151,9 @@ Partial Public Class Form1
         System.Threading.Thread.Sleep(TIMER_SEQ_MC_PARA_ALL_WRITE)
 
         If (flg_open_servo_parameter_dlg <> 0) Then
-            ' Every exception thrown below ends in the empty Catch at the bottom, including
-            ' "Cancel" and the timeout and command errors. So the worker always completes without
-            ' an Error, no message reaches the user, and a failed write also skips the read-back.
+            ' Every exception thrown below ends in the Catch at the bottom, including "Cancel" and
+            ' the timeout and command errors. A failed write skips the read-back, and its message
+            ' is shown when the worker completes; a cancel stays silent.
             Try
                 If (f_rw_servopara = 1) Then     ' Write
                     ' Frame layout: byte 0 is the command code, byte 1 the link address, bytes 2-3
@@ -269,6 +269,9 @@ Partial Public Class Form1
                 End If
 
             Catch ex As Exception
+                If Not BackgroundWorker_RdWrServoPara.CancellationPending Then
+                    e.Result = ex.Message
+                End If
             End Try
         End If
     End Sub
@@ -291,6 +294,9 @@ Partial Public Class Form1
         If (f_timer_work = 0) Then
             Timer1.Enabled = True
             Timer1.Interval = TIMER_INTERVAL
+        End If
+        If e.Result IsNot Nothing Then
+            MessageBox.Show(Me, e.Result, "エラー")
         End If
     End Sub
 
@@ -447,8 +453,8 @@ Partial Public Class Form1
             Case 1
                 TextBox_McCmdData_HSpeed.Text = CInt(lval32).ToString
                 TextBox_DriveSpeedH.Text = CInt(lval32).ToString
-                TextBox_HexStr_RdOnly_DeviceD(3).Text = lval16_l.ToString("X4")   ' Hex文字列変換
-                TextBox_HexStr_RdOnly_DeviceD(2).Text = lval16_h.ToString("X4")   ' Hex文字列変換
+                TextBox_HexStr_RdOnly_DeviceD(2).Text = lval16_l.ToString("X4")   ' Hex文字列変換
+                TextBox_HexStr_RdOnly_DeviceD(3).Text = lval16_h.ToString("X4")   ' Hex文字列変換
             Case 2
                 TextBox_McCmdData_LSpeed.Text = CInt(lval32).ToString
                 TextBox_DriveSpeedL.Text = CInt(lval32).ToString

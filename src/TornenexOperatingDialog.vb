@@ -131,11 +131,13 @@ Public Class TornenexOperatingDialog
             Else
                 UI16_LValue = Convert.ToUInt32(form.TextBox_Split_L.Text)
             End If
-            ' Rebuilds the value as high * 4096 + low. For example, 1 and 904 give back 5000.
-            I_32Val = UI16_HValue * 4096
-            I_32Val = I_32Val + UI16_LValue
+            ' Rebuilds the value as high * 4096 + low, each part at most 4095. For example, 1 and
+            ' 904 give back 5000.
+            I_32Val = Math.Min(UI16_HValue, 4095) * 4096
+            I_32Val = I_32Val + Math.Min(UI16_LValue, 4095)
             sender.text = Convert.ToString(I_32Val)
         End If
+        form.Dispose()
 
     End Sub
 

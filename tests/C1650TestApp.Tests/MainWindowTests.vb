@@ -119,6 +119,13 @@ Public Class MainWindowTests
         WaitFor(Function() form.Label_InfoTriangle.Text = "＜台形駆動＞" AndAlso form.TextBox_MaxSpd.Text = "2000.0" AndAlso form.TextBox_AccTime.Text = "0.180000" AndAlso form.TextBox_MovTime.Text = "1.162000" AndAlso form.TextBox_AccPls.Text = "198.0")
         controller.SetLong(0, 100)
         WaitFor(Function() form.Label_InfoTriangle.Text = "＜三角駆動＞" AndAlso form.TextBox_MaxSpd.Text = "1019.8" AndAlso form.TextBox_AccTime.Text = "0.081980")
+
+        ' Switches 3 and 4 (read at a restart) double the ramps: 600 pulses stay a triangle.
+        controller.D(62) = &HC
+        controller.M(15) = True
+        WaitFor(Function() form.Label_DispSetupSW4.Text = "4) [0.025ms/kpps]")
+        controller.SetLong(0, 600)
+        WaitFor(Function() form.Label_InfoTriangle.Text = "＜三角駆動＞" AndAlso form.TextBox_MaxSpd.Text = "1743.6" AndAlso form.TextBox_AccTime.Text = "0.308712")
     End Sub
 
     <Fact>

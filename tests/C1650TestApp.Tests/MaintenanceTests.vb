@@ -116,6 +116,7 @@ Public Class MaintenanceTests
         ClickAt(para.Button_WrServoPara)
         ' The write ends with the parameters read back into the grid.
         WaitFor(Function() controller.GetLong(0) = 1500 AndAlso controller.GetLong(2) = 2500 AndAlso Not form.ProgressBar1.Visible)
+        Run(Sub() Assert.Equal("09C4", form.TabPage3.Controls("TextBox_DeviceD2").Text))
 
         Dim path = NewTempPath(".csv")
         Dim sjis = Text.Encoding.GetEncoding("shift_jis")
@@ -140,9 +141,11 @@ Public Class MaintenanceTests
         AnswerMessageBox(DialogResult.OK)
         WaitFor(Function() controller.Eeprom Is Nothing)
 
-        ' Back in the main window the written values show.
-        Run(Sub() para.Close())
-        ClickAt(dialog.Button_CloseDialog)
+        ' A write that gets no answer says so, and polling finds the main protocol again, where the
+        ' values written before show.
+        controller.Maintenance = False
+        Post(Sub() para.Button_WrServoPara.PerformClick())
+        Assert.Equal("タイムアウトエラー", AnswerMessageBox())
         WaitUntilMainProtocol()
         Run(Sub() Assert.Equal("2500", form.TextBox_DriveSpeedH.Text))
     End Sub
@@ -167,6 +170,8 @@ Public Class MaintenanceTests
         OpenMaintenance()
         ClickAt(dialog.Button_Cmd05h)
         WaitFor(Function() dialog.TextBox_Rsp05h.Text <> "")
+        ' A second request while the log is built is dropped.
+        Raise(dialog.Button_GetTornenexLog, "OnClick", EventArgs.Empty)
         Raise(dialog.Button_GetTornenexLog, "OnClick", EventArgs.Empty)
         WaitFor(Function() Clipboard.GetText().Contains(",Cmd,04,00,05,09,") AndAlso Clipboard.GetText().Contains(",Rsp,0A,00,00,02,00,00,00,81,00,8D"))
     End Sub
