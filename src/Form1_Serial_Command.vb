@@ -543,7 +543,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' As the drive boxes above: a rejected entry is replaced by the cached value and nothing is
     ''' sent; on leaving, an unchanged value sends nothing. Device, words and parameter number are
-    ''' those of Form1.12 and the CSV load.
+    ''' those of Form1.McDebugData.vb and the CSV load.
     ''' </summary>
     Private Sub write_TextBox_Para(box As TextBox, only_changed As Boolean)
         Dim D_No As Integer
