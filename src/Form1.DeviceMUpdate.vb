@@ -509,9 +509,9 @@ Partial Public Class Form1
         End If
 
         ' This test runs after the one for bit 3C, so when both bits are set timer_seq_no ends at
-        ' 0, not TIMER_SEQ_MC_ALL_READ.
+        ' TIMER_SEQ_RESET, not TIMER_SEQ_MC_ALL_READ.
         If DeviceM(&H3F) <> 0 Then
-            timer_seq_no = 0
+            timer_seq_no = TIMER_SEQ_RESET
             Button_reboot.BackColor = Color.Lime
             Button_reboot2.BackColor = Color.Lime
         Else

@@ -112,7 +112,7 @@ Partial Public Class Form1
         disp_SetupSW(-1)
 
         ' McProtocolのシーケンス番号クリア
-        timer_seq_no = 0
+        timer_seq_no = TIMER_SEQ_RESET
 
     End Sub
 #End Region

@@ -24,7 +24,7 @@ Partial Public Class Form1
     'when SelLanguage is 1:	SelectWord(x, 1) is english
     'when SelLanguage is 2:	SelectWord(x, 2) is chinese
 
-    Dim timer_seq_no As Integer = 0
+    Dim timer_seq_no As Integer = TIMER_SEQ_RESET
 
     ''' <summary>
     ''' Nonzero means the operator paused communication by double-clicking the port label.
@@ -205,7 +205,7 @@ Partial Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Size = New System.Drawing.Size(720, 540)
+        Size = New System.Drawing.Size(ME_WIDTH, ME_HEIGHT)
 
         f_HalfDuplex = 0
         Dim bld_dtime As System.DateTime
@@ -356,9 +356,9 @@ Partial Public Class Form1
 
         Me.Button_ChangeTestMode.Visible = False
 
-        Size = New System.Drawing.Size(720, 540)
-        Me.MinimumSize = New System.Drawing.Size(720, 540)
-        Me.MaximumSize = New System.Drawing.Size(720, 540)
+        Size = New System.Drawing.Size(ME_WIDTH, ME_HEIGHT)
+        Me.MinimumSize = New System.Drawing.Size(ME_WIDTH_MIN, ME_HEIGHT_MIN)
+        Me.MaximumSize = New System.Drawing.Size(ME_WIDTH_MAX, ME_HEIGHT_MAX)
 
         Me.FormBorderStyle = FormBorderStyle.Sizable
         Me.MinimizeBox = True
@@ -585,7 +585,7 @@ Partial Public Class Form1
                 ' MelComm startup order: ask the name, check it, clear the command bits,
                 ' optionally write all parameters, read all devices, register the monitor if the
                 ' version allows, then poll.
-                If timer_seq_no = 0 Then
+                If timer_seq_no = TIMER_SEQ_RESET Then
                     act_McProtocol_UI_Control_Enable(False)
 
                     TargetName = ""
@@ -593,8 +593,8 @@ Partial Public Class Form1
                     start_AsciiName()
                     req_update_C1650_ParaNo = -1
 
-                    timer_seq_no = 1
-                ElseIf timer_seq_no = 1 Then
+                    timer_seq_no = TIMER_SEQ_CHK_CONNECT_C1650
+                ElseIf timer_seq_no = TIMER_SEQ_CHK_CONNECT_C1650 Then
                     ' The name must start with "C165"; until it does, the name request is sent
                     ' again on each tick.
                     If TargetName.IndexOf("C165") = 0 Then
