@@ -173,7 +173,7 @@ Partial Public Class Form1
                     ' MAX_BIN_DATA above it raises IndexOutOfRangeException, which the Catch below
                     ' reports and then abandons the update.
                     BinData(adr - BinData_ofs_adr) = CByte("&H" + r_d.Substring(j, 2))
-                    adr = System.Convert.ToUInt64(adr + 1)
+                    adr += 1
                 Next
                 If (adr > typeS_adr_max) Then
                     typeS_adr_max = adr
@@ -236,16 +236,15 @@ Partial Public Class Form1
         ' are not read as this reply.
         SerialPort1.DiscardOutBuffer()
         SerialPort1.DiscardInBuffer()
-        SerialPort1.Write(CmdBuff, 0, CInt(send_size))
+        SerialPort1.Write(CmdBuff, 0, send_size)
 
         str = create_string_TornenexCmd()
         Me.Invoke(New Delegate_DispStringData(AddressOf disp_TornenexCmdPacket), New Object() {str})
 
-        ' Sleep time is (send_size + rsp_size + 4) * &H2AF8 \ TornenexBaudRate, in ms. The integer
-        ' division "\" already truncates before Math.Ceiling. At 19200 baud, a 4-byte command with
-        ' rsp_size 0 gives 88000 \ 19200 = 4 ms. The ASCII ID read (rsp_size 52) gives 660000 \
-        ' 19200 = 34 ms.
-        Thread.Sleep(Convert.ToInt32(Math.Ceiling(((send_size + rsp_size) + 4) * &H2AF8 \ TornenexBaudRate)))
+        ' Sleep time is (send_size + rsp_size + 4) * &H2AF8 \ TornenexBaudRate, in ms, by integer
+        ' division. At 19200 baud, a 4-byte command with rsp_size 0 gives 88000 \ 19200 = 4 ms. The
+        ' ASCII ID read (rsp_size 52) gives 660000 \ 19200 = 34 ms.
+        Thread.Sleep(((send_size + rsp_size) + 4) * &H2AF8 \ TornenexBaudRate)
 
         Dim err_s As String
         err_s = read_TornenexAns()
@@ -424,7 +423,7 @@ Partial Public Class Form1
                 bin_idx = adr - BinData_ofs_adr
                 For i = 0 To byte_size - 1
                     CmdBuff(3 + i) = BinData(CInt(bin_idx))
-                    bin_idx = System.Convert.ToUInt64(bin_idx + 1)
+                    bin_idx += 1
                 Next
 
                 err_s = exeTornenex(TornenexAdr, &HEC, CByte(byte_size), 0)
@@ -481,7 +480,6 @@ Partial Public Class Form1
             End If
             Thread.Sleep(FirmUpdateWaitTime_D)
             Dim s As String
-            s = ""
             s = "　　　アップデート正常完了　　　" + vbCr + vbCr + "　　メンテナンス画面を閉じます　"
             ' This flag is set only after the checksum matches. RunWorkerCompleted then
             ' reinitialises the port at 19200, opens it and closes the dialog.

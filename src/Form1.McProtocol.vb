@@ -758,8 +758,6 @@ Partial Public Class Form1
 
     Private Sub CmdAct_WriteWordDevice_StrData(ByVal dev_no As Integer, ByVal dev_size As Integer, ByVal str_data As String)
 
-        Dim array_size As UInt16 = 0
-
         Dim buff() As Byte
         Dim header_sbf As String
         Dim mcmd_sbf As String
@@ -805,11 +803,9 @@ Partial Public Class Form1
                 cmdidx = Chg_Str_to_Array(buff(2).ToString("X2"), cmdbuff, cmdidx)
             End If
 
-            array_size = cmdidx
-
             If change_com_working() Then
                 ProgressBar1.Visible = True
-                Set_CmdBuff_MelComm_Type4_4CFrame(cmdbuff, array_size)
+                Set_CmdBuff_MelComm_Type4_4CFrame(cmdbuff, cmdidx)
                 BackgroundWorker_MC_Type4_4CFrame.RunWorkerAsync()
             End If
         End If
@@ -817,8 +813,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub CmdAct_WriteBitDevice_BitData(ByVal device_no As Integer, ByVal bit_data As Integer)
-
-        Dim array_size As UInt16 = 0
 
         ' Nothing is sent while SetupSW is negative.
         If SetupSW < 0 Then
@@ -863,8 +857,6 @@ Partial Public Class Form1
         'devicedata
         cmdidx = Chg_Str_to_Array(data_sbf, cmdbuff, cmdidx)
 
-        array_size = cmdidx
-
         ' Waits up to 1 s for a running exchange to finish. DoEvents lets RunWorkerCompleted run
         ' and clear f_com_work; other UI events can run during the wait too.
         If f_timer_work <= 0 And f_com_work <> 0 Then
@@ -883,7 +875,7 @@ Partial Public Class Form1
             If device_no < 24 AndAlso bit_data <> 0 Then
                 OnTimer_DeviceM(device_no).Start()
             End If
-            Set_CmdBuff_MelComm_Type4_4CFrame(cmdbuff, array_size)
+            Set_CmdBuff_MelComm_Type4_4CFrame(cmdbuff, cmdidx)
             BackgroundWorker_MC_Type4_4CFrame.RunWorkerAsync()
         End If
 

@@ -45,8 +45,6 @@ Partial Public Class Form1
     Private Sub start_RunMonitor2_Device()
         Dim lwkCmd As String
         Dim lwkSubCmd As String
-        Dim lwkStartDevice As String
-        Dim lwkDevicePoint As String
         Dim index As UShort
         Dim wkstr As String
         Dim sendbuff(240) As Byte
@@ -92,8 +90,6 @@ Partial Public Class Form1
     Private Sub start_SetMon_RunMonitor_Device()
         Dim lwkCmd As String
         Dim lwkSubCmd As String
-        Dim lwkStartDevice As String
-        Dim lwkDevicePoint As String
         Dim index As UShort
         Dim wkstr As String
         Dim sendbuff(360) As Byte

@@ -242,12 +242,6 @@ Partial Public Class Form1
                     ' leaves the display unchanged.
                     If (RspBuff(0) = &H86) Then
 
-                        Dim contenttype As Byte
-                        Dim contentsize As Byte
-
-                        contenttype = RspBuff(3)
-                        contentsize = RspBuff(4)
-
                         For i As Byte = 0 To DriveParaSize - 1
                             Dim recvdata(0 To 3) As Byte
                             ' The reply uses the same 4-byte stride as the write frame: parameter
@@ -446,38 +440,38 @@ Partial Public Class Form1
 
         Select Case pr_no
             Case 0
-                TextBox_McCmdData_Pulse.Text = CInt(lval32).ToString
-                TextBox_DrivePulse.Text = CInt(lval32).ToString
+                TextBox_McCmdData_Pulse.Text = lval32.ToString
+                TextBox_DrivePulse.Text = lval32.ToString
                 TextBox_HexStr_RdOnly_DeviceD(0).Text = lval16_l.ToString("X4")   ' Hex文字列変換
                 TextBox_HexStr_RdOnly_DeviceD(1).Text = lval16_h.ToString("X4")   ' Hex文字列変換
             Case 1
-                TextBox_McCmdData_HSpeed.Text = CInt(lval32).ToString
-                TextBox_DriveSpeedH.Text = CInt(lval32).ToString
+                TextBox_McCmdData_HSpeed.Text = lval32.ToString
+                TextBox_DriveSpeedH.Text = lval32.ToString
                 TextBox_HexStr_RdOnly_DeviceD(2).Text = lval16_l.ToString("X4")   ' Hex文字列変換
                 TextBox_HexStr_RdOnly_DeviceD(3).Text = lval16_h.ToString("X4")   ' Hex文字列変換
             Case 2
-                TextBox_McCmdData_LSpeed.Text = CInt(lval32).ToString
-                TextBox_DriveSpeedL.Text = CInt(lval32).ToString
+                TextBox_McCmdData_LSpeed.Text = lval32.ToString
+                TextBox_DriveSpeedL.Text = lval32.ToString
                 TextBox_HexStr_RdOnly_DeviceD(4).Text = lval16_l.ToString("X4")   ' Hex文字列変換
                 TextBox_HexStr_RdOnly_DeviceD(5).Text = lval16_h.ToString("X4")   ' Hex文字列変換
             Case 3
-                TextBox_McCmdData_Rate.Text = CInt(lval32).ToString
-                TextBox_DriveRate.Text = CInt(lval32).ToString
+                TextBox_McCmdData_Rate.Text = lval32.ToString
+                TextBox_DriveRate.Text = lval32.ToString
                 TextBox_HexStr_RdOnly_DeviceD(6).Text = lval16_l.ToString("X4")   ' Hex文字列変換
             Case 4
-                TextBox_McCmdData_MinPulse.Text = CInt(lval32).ToString
+                TextBox_McCmdData_MinPulse.Text = lval32.ToString
                 TextBox_HexStr_RdOnly_DeviceD(8).Text = lval16_l.ToString("X4")   ' Hex文字列変換
             Case 5
-                TextBox_McCmdData_WaitTime.Text = CInt(lval32).ToString
-                TextBox_WaitTime.Text = CInt(lval32).ToString
+                TextBox_McCmdData_WaitTime.Text = lval32.ToString
+                TextBox_WaitTime.Text = lval32.ToString
                 TextBox_HexStr_RdOnly_DeviceD(9).Text = lval16_l.ToString("X4")   ' Hex文字列変換
             Case 6
-                TextBox_McCmdData_DriveTime.Text = CInt(lval32).ToString
-                TextBox_DriveTime.Text = CInt(lval32).ToString
+                TextBox_McCmdData_DriveTime.Text = lval32.ToString
+                TextBox_DriveTime.Text = lval32.ToString
                 TextBox_HexStr_RdOnly_DeviceD(10).Text = lval16_l.ToString("X4")   ' Hex文字列変換
             Case 7
-                TextBox_McCmdData_RepeatCnt.Text = CInt(lval32).ToString
-                TextBox_Repeat.Text = CInt(lval32).ToString
+                TextBox_McCmdData_RepeatCnt.Text = lval32.ToString
+                TextBox_Repeat.Text = lval32.ToString
                 TextBox_HexStr_RdOnly_DeviceD(12).Text = lval16_l.ToString("X4")   ' Hex文字列変換
 
             ' For parameters 10 to 20 the low-word hex box is 16 + 2*(pr_no - 10) and the high
@@ -550,7 +544,7 @@ Partial Public Class Form1
 
         ' The grid is only touched while the dialog is open, since closing it clears the flag.
         If (flg_open_servo_parameter_dlg <> 0) Then
-            servo_para_dlg.DataGridView_ServoPara.Item(0, pr_no).Value = CInt(lval32).ToString
+            servo_para_dlg.DataGridView_ServoPara.Item(0, pr_no).Value = lval32.ToString
         End If
 
     End Sub

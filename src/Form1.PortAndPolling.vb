@@ -782,8 +782,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Function change_com_working() As Boolean
 
-        Dim BgWorker_busy As Boolean
-
         If f_com_work < 0 Then
             change_com_working = False
             Exit Function
@@ -799,20 +797,17 @@ Partial Public Class Form1
             Exit Function
         End If
 
-        BgWorker_busy = BackgroundWorker_RdWrServoPara.IsBusy
-        If BgWorker_busy Then
+        If BackgroundWorker_RdWrServoPara.IsBusy Then
             change_com_working = False
             Exit Function
         End If
 
-        BgWorker_busy = BackgroundWorker_TornenexOnlineUpdate.IsBusy
-        If BgWorker_busy Then
+        If BackgroundWorker_TornenexOnlineUpdate.IsBusy Then
             change_com_working = False
             Exit Function
         End If
 
-        BgWorker_busy = BackgroundWorker_LogCreate.IsBusy
-        If BgWorker_busy Then
+        If BackgroundWorker_LogCreate.IsBusy Then
             change_com_working = False
             Exit Function
         End If
@@ -855,7 +850,7 @@ Partial Public Class Form1
         ' Each byte is counted as 11 bits on the wire. "\" is integer division, so the +1 rounds
         ' up the truncated part, and 10 ms is added as margin. Example: 20 bytes at 38400 gives
         ' 220000 \ 38400 = 5, then 6, then 16 ms. byte_size above about 195000 overflows Integer.
-        Dim msec = CInt(Decimal.Add(Math.Ceiling(CDec(byte_size * 11000 \ TornenexBaudRate)), 1)) + 10
+        Dim msec = byte_size * 11000 \ TornenexBaudRate + 1 + 10
 
         System.Threading.Thread.Sleep(msec)
     End Sub

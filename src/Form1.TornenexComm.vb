@@ -960,21 +960,16 @@ Partial Public Class Form1
     ''' </summary>
     Private Function read_TornenexAns() As String
         Dim j As Integer
-        Dim reader As SerialPort
-        Dim retStr As String
-
 
         f_TornenexAnsState = -1
-        reader = SerialPort1
 
         Try
-            RspBuff(0) = CByte(reader.ReadByte())
+            RspBuff(0) = CByte(SerialPort1.ReadByte())
             For j = 1 To CInt(RspBuff(0) - 1)
-                RspBuff(j) = CByte(reader.ReadByte())
+                RspBuff(j) = CByte(SerialPort1.ReadByte())
             Next
 
-            retStr = check_TornenexAns()
-            Return (retStr)
+            Return (check_TornenexAns())
 
         Catch ex As Exception
             Return (ex.Message)

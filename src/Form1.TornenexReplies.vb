@@ -386,8 +386,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub end_process_Cmd4Fh()
-        Dim speed_s As Byte
-        Dim speed_e As Byte
         Dim i As Byte
         Dim Total_ParaSize As Integer
         If Me.flg_open_tornenex_dlg <> 0 Then
@@ -397,8 +395,6 @@ Partial Public Class Form1
                 ' = 254) it could never match and no parameter would be shown.
                 Total_ParaSize = Me.C1650ParaInfo.Length * &H4 + &H6
                 If Me.RspBuff(0) = Total_ParaSize Then
-                    speed_s = Me.RspBuff(3)
-                    speed_e = Me.RspBuff(4)
                     ' Every entry takes 4 bytes here, whatever size its table entry declares.
                     ' Entry i sits at indexes 5+4i to 8+4i, so entry 31 ends at index 132.
                     For i = 0 To Me.C1650ParaInfo.Length - 1

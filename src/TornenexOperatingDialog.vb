@@ -16,7 +16,6 @@ Public Class TornenexOperatingDialog
 
     Private Sub Button_MotFileOpen_Click(sender As Object, e As EventArgs) Handles Button_MotFileOpen.Click
         Dim I_opfd As OpenFileDialog = New OpenFileDialog()
-        Dim I_file As String
 
         I_opfd.FileName = "*.mot"
         I_opfd.FilterIndex = 1
@@ -24,10 +23,9 @@ Public Class TornenexOperatingDialog
 
         ' Mot File Open Dialog表示
         If (I_opfd.ShowDialog() = DialogResult.OK) Then
-            I_file = I_opfd.FileName
             ' The text box is bound to the MotFileName setting on property change, so this also
             ' updates the setting.
-            Me.TextBox_MotFileName.Text = I_file
+            Me.TextBox_MotFileName.Text = I_opfd.FileName
         End If
     End Sub
 
@@ -46,10 +44,8 @@ Public Class TornenexOperatingDialog
     Private Sub TextBox_MotFileName_DragDrop(sender As Object, e As DragEventArgs) Handles TextBox_MotFileName.DragDrop
         ' アイテムのデータをすべて取得する.
         Dim I_files() As String = CType(e.Data.GetData((DataFormats.FileDrop)), String())
-        Dim I_file As String
         ' Only the first dropped file is used; any others are ignored.
-        I_file = I_files(0)
-        TextBox_MotFileName.Text = I_file
+        TextBox_MotFileName.Text = I_files(0)
     End Sub
 
     ' メンテナンスモード終了ボタンClick時処理
