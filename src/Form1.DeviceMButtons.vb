@@ -219,14 +219,14 @@ Partial Public Class Form1
             Button_ExtIn_Idx4.MouseUp, Button_ExtIn_Rtn.MouseUp, Button_StartDriveHome.MouseUp, _
             Button_StartDriveHomeB.MouseUp, Button_reboot.MouseUp, Button_reboot2.MouseUp, Button_StartDriveCcw.MouseUp
         ' sender.Name is bound at run time, so the sender must expose a Name property.
-        Dim led_no As Integer = get_DeviceM_No_from_UI_Name(sender.Name)
-        If led_no < 0 Then
+        Dim device_no As Integer = get_DeviceM_No_from_UI_Name(sender.Name)
+        If device_no < 0 Then
             Return
         End If
         ' Release clears the bit, so the button acts as a momentary contact. WinForms raises
         ' MouseUp on the control that got MouseDown, so releasing outside the button still clears
         ' the bit.
-        CmdAct_WriteBitDevice_BitData(led_no, 0)
+        CmdAct_WriteBitDevice_BitData(device_no, 0)
     End Sub
 
     ''' <summary>
@@ -239,11 +239,11 @@ Partial Public Class Form1
             Button_ExtIn_Idx2.MouseDown, Button_ExtIn_Idx3.MouseDown, Button_ExtIn_Idx4.MouseDown, _
             Button_ExtIn_Rtn.MouseDown, Button_StartDriveHome.MouseDown, Button_StartDriveHomeB.MouseDown, _
             Button_reboot.MouseDown, Button_reboot2.MouseDown
-        Dim led_no As Integer = get_DeviceM_No_from_UI_Name(sender.Name)
-        If led_no < 0 Then
+        Dim device_no As Integer = get_DeviceM_No_from_UI_Name(sender.Name)
+        If device_no < 0 Then
             Return
         End If
-        CmdAct_WriteBitDevice_BitData(led_no, 1)
+        CmdAct_WriteBitDevice_BitData(device_no, 1)
     End Sub
     ''' <summary>
     ''' CheckedChanged also fires when Checked is set from code, so that sends a write too.

@@ -15,7 +15,7 @@ Partial Public Class Form1
         Dim c10_mc As String
         Dim c14_mc As String
         Dim c16_mc As String
-        Dim rcvbuff(200) As Byte
+        Dim sendbuff(200) As Byte
         Dim buff_cnt As UInt16 = 0
 
         c4_mc = "1401"      'コマンド
@@ -28,26 +28,26 @@ Partial Public Class Form1
         c16_mc = (0).ToString("X4")   'データ
 
         'C4
-        buff_cnt = Chg_Str_to_Array(c4_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c4_mc, sendbuff, buff_cnt)
         'C6
-        buff_cnt = Chg_Str_to_Array(c6_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c6_mc, sendbuff, buff_cnt)
         'C8
-        buff_cnt = Chg_Str_to_Array(c8_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c8_mc, sendbuff, buff_cnt)
         'C10
-        buff_cnt = Chg_Str_to_Array(c10_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c10_mc, sendbuff, buff_cnt)
         'C14
-        buff_cnt = Chg_Str_to_Array(c14_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c14_mc, sendbuff, buff_cnt)
         'C16
-        buff_cnt = Chg_Str_to_Array(c16_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c16_mc, sendbuff, buff_cnt)
         ' The point count above is 2, so the zero data field is appended once per point. If that
         ' count changes, the number of data fields that follow must change with it, or the count
         ' and the data in the frame disagree.
-        buff_cnt = Chg_Str_to_Array(c16_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c16_mc, sendbuff, buff_cnt)
 
         ' The fields go in the order command, subcommand, device code, head device, count, data.
         ' Each Chg_Str_to_Array call starts from the count returned by the previous one, and that
         ' running count is passed here with the buffer.
-        Set_CmdBuff_MelComm_Type4_4CFrame(rcvbuff, buff_cnt)
+        Set_CmdBuff_MelComm_Type4_4CFrame(sendbuff, buff_cnt)
 
         ' RunWorkerAsync throws InvalidOperationException while the worker is still busy, so this
         ' must not be called while an earlier exchange is running.
@@ -70,7 +70,7 @@ Partial Public Class Form1
         Dim c8_mc As String
         Dim c10_mc As String
         Dim c14_mc As String
-        Dim rcvbuff(200) As Byte
+        Dim sendbuff(200) As Byte
         Dim buff_cnt As UInt16 = 0
 
         c4_mc = "0401"      'コマンド
@@ -84,17 +84,17 @@ Partial Public Class Form1
         c14_mc = (Button_DeviceM.Length).ToString("X4")   '点数
 
         'C4
-        buff_cnt = Chg_Str_to_Array(c4_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c4_mc, sendbuff, buff_cnt)
         'C6
-        buff_cnt = Chg_Str_to_Array(c6_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c6_mc, sendbuff, buff_cnt)
         'C8
-        buff_cnt = Chg_Str_to_Array(c8_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c8_mc, sendbuff, buff_cnt)
         'C10
-        buff_cnt = Chg_Str_to_Array(c10_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c10_mc, sendbuff, buff_cnt)
         'C14
-        buff_cnt = Chg_Str_to_Array(c14_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c14_mc, sendbuff, buff_cnt)
 
-        Set_CmdBuff_MelComm_Type4_4CFrame(rcvbuff, buff_cnt)
+        Set_CmdBuff_MelComm_Type4_4CFrame(sendbuff, buff_cnt)
 
         ' Same rule as the clear: a read started while the worker is busy throws instead of
         ' waiting.
@@ -734,7 +734,7 @@ Partial Public Class Form1
         Dim c8_mc As String
         Dim c10_mc As String
         Dim c14_mc As String
-        Dim rcvbuff(100) As Byte
+        Dim sendbuff(100) As Byte
         Dim buff_cnt As UInt16 = 0
 
         c4_mc = "0401"      'コマンド
@@ -746,18 +746,18 @@ Partial Public Class Form1
         c14_mc = "0005"     'コードオブジェクト点数
 
         'C4
-        buff_cnt = Chg_Str_to_Array(c4_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c4_mc, sendbuff, buff_cnt)
         'C6
-        buff_cnt = Chg_Str_to_Array(c6_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c6_mc, sendbuff, buff_cnt)
         'C8
-        buff_cnt = Chg_Str_to_Array(c8_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c8_mc, sendbuff, buff_cnt)
         'C10
-        buff_cnt = Chg_Str_to_Array(c10_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c10_mc, sendbuff, buff_cnt)
         'C14
-        buff_cnt = Chg_Str_to_Array(c14_mc, rcvbuff, buff_cnt)
+        buff_cnt = Chg_Str_to_Array(c14_mc, sendbuff, buff_cnt)
 
         ' Same field order as the M frames, but no data field follows the count.
-        Set_CmdBuff_MelComm_Type4_4CFrame(rcvbuff, buff_cnt)
+        Set_CmdBuff_MelComm_Type4_4CFrame(sendbuff, buff_cnt)
 
         BackgroundWorker_MC_Type4_4CFrame.RunWorkerAsync()
     End Sub

@@ -300,24 +300,24 @@ Partial Public Class Form1
 
                 ' These fields come from the sent command (CmdBuff 17 onward, the payload after
                 ' the 17-byte header), not from the reply. This matches the reply to its request.
-                Dim end_code As String = ""
-                end_code &= Chr(CmdBuff(17))
-                end_code &= Chr(CmdBuff(18))
-                end_code &= Chr(CmdBuff(19))
-                end_code &= Chr(CmdBuff(20))
-                Dim device_code As String = ""
-                device_code &= Chr(CmdBuff(21))
-                device_code &= Chr(CmdBuff(22))
-                device_code &= Chr(CmdBuff(23))
-                device_code &= Chr(CmdBuff(24))
-                Dim mode_code As String = ""
-                mode_code &= Chr(CmdBuff(25))
-                mode_code &= Chr(CmdBuff(26))
+                Dim cmd_code As String = ""
+                cmd_code &= Chr(CmdBuff(17))
+                cmd_code &= Chr(CmdBuff(18))
+                cmd_code &= Chr(CmdBuff(19))
+                cmd_code &= Chr(CmdBuff(20))
+                Dim subcmd_code As String = ""
+                subcmd_code &= Chr(CmdBuff(21))
+                subcmd_code &= Chr(CmdBuff(22))
+                subcmd_code &= Chr(CmdBuff(23))
+                subcmd_code &= Chr(CmdBuff(24))
+                Dim dev_code As String = ""
+                dev_code &= Chr(CmdBuff(25))
+                dev_code &= Chr(CmdBuff(26))
 
-                If end_code = "1612" Then
+                If cmd_code = "1612" Then
                     work_protocol = 1
-                ElseIf end_code = "1401" Then
-                    If device_code = "0001" Then
+                ElseIf cmd_code = "1401" Then
+                    If subcmd_code = "0001" Then
                         ' 42 bytes is a single bit write. CmdBuff 31-32 are the last two digits of
                         ' the six-digit device number, and CmdBuff 37 is the written bit
                         ' character.
@@ -325,13 +325,13 @@ Partial Public Class Form1
                             Dim offset_str As String = ""
                             offset_str &= Chr(CmdBuff(31))
                             offset_str &= Chr(CmdBuff(32))
-                            Dim size_str As String = Chr(CmdBuff(37))
+                            Dim bit_str As String = Chr(CmdBuff(37))
                             Dim offset As Integer = Convert.ToInt32(offset_str)
                             ' Keeps the index within the 24 entries of CmdData_DeviceM and
                             ' OnTimer_DeviceM.
                             If offset < 24 Then
-                                CmdData_DeviceM(offset) = Convert.ToInt32(size_str)
-                                If size_str = "1" Then
+                                CmdData_DeviceM(offset) = Convert.ToInt32(bit_str)
+                                If bit_str = "1" Then
                                     If Not OnTimer_DeviceM(offset).IsRunning Then
                                         Start_DeviceM_Clear(offset)
                                         ' Returns before ProgressBar1, f_com_work and the polling
@@ -345,8 +345,8 @@ Partial Public Class Form1
                                 CmdData_DeviceM(Idx) = 0
                             Next
                         End If
-                    ElseIf device_code = "0000" Then
-                        If mode_code = "D*" Then
+                    ElseIf subcmd_code = "0000" Then
+                        If dev_code = "D*" Then
                             timer_seq_no = TIMER_SEQ_MC_ALL_READ
                         End If
                     End If
@@ -354,22 +354,22 @@ Partial Public Class Form1
 
             ElseIf RspBuff(0) = 2 Then
 
-                Dim end_code As String = ""
-                end_code &= Chr(CmdBuff(17))
-                end_code &= Chr(CmdBuff(18))
-                end_code &= Chr(CmdBuff(19))
-                end_code &= Chr(CmdBuff(20))
-                Dim device_code As String = ""
-                device_code &= Chr(CmdBuff(21))
-                device_code &= Chr(CmdBuff(22))
-                device_code &= Chr(CmdBuff(23))
-                device_code &= Chr(CmdBuff(24))
+                Dim cmd_code As String = ""
+                cmd_code &= Chr(CmdBuff(17))
+                cmd_code &= Chr(CmdBuff(18))
+                cmd_code &= Chr(CmdBuff(19))
+                cmd_code &= Chr(CmdBuff(20))
+                Dim subcmd_code As String = ""
+                subcmd_code &= Chr(CmdBuff(21))
+                subcmd_code &= Chr(CmdBuff(22))
+                subcmd_code &= Chr(CmdBuff(23))
+                subcmd_code &= Chr(CmdBuff(24))
 
-                If end_code = "0401" Then
+                If cmd_code = "0401" Then
 
-                    Dim mode_code As String = ""
-                    mode_code &= Chr(CmdBuff(25))
-                    mode_code &= Chr(CmdBuff(26))
+                    Dim dev_code As String = ""
+                    dev_code &= Chr(CmdBuff(25))
+                    dev_code &= Chr(CmdBuff(26))
 
                     Dim offset_str As String = ""
                     offset_str &= Chr(CmdBuff(27))
@@ -385,7 +385,7 @@ Partial Public Class Form1
                     size_str &= Chr(CmdBuff(35))
                     size_str &= Chr(CmdBuff(36))
 
-                    If device_code = "0001" Then
+                    If subcmd_code = "0001" Then
                         ' Reply data starts at index 17 with 5 bytes after it, so the 128 data
                         ' characters asked for give 17+128+5 = 150.
                         If McRcvCnt = 150 Then
@@ -397,7 +397,7 @@ Partial Public Class Form1
                             Next
                             update_All_M(data_array)
                         End If
-                    ElseIf device_code = "0000" Then
+                    ElseIf subcmd_code = "0000" Then
                         ' The device number was sent as six decimal digits, so it converts
                         ' directly. The size was sent as four hex digits.
                         Dim offset_int As Integer = offset_str
@@ -405,7 +405,7 @@ Partial Public Class Form1
                         ' Each word is four hex characters. A size of "0005" gives 20 characters
                         ' and an expected reply length of 22+20 = 42.
                         Dim byte_size As Integer = size_int * 4
-                        If mode_code = "D*" Then
+                        If dev_code = "D*" Then
                             If McRcvCnt = (22 + byte_size) Then
                                 Dim dataidx As UInt16 = 17
                                 Dim data_array(byte_size) As Byte
@@ -428,9 +428,9 @@ Partial Public Class Form1
                         End If
                     End If
 
-                ElseIf end_code = "0801" Then
+                ElseIf cmd_code = "0801" Then
 
-                ElseIf end_code = "0802" Then
+                ElseIf cmd_code = "0802" Then
 
                     If McRcvCnt = 118 Then
                         Dim dataidx As UInt16 = 17
@@ -450,7 +450,7 @@ Partial Public Class Form1
                         update_RunMonitor_Device(data_array)
                     End If
 
-                ElseIf end_code = "0403" Then
+                ElseIf cmd_code = "0403" Then
 
                     If McRcvCnt = 118 Then
                         Dim dataidx As UInt16 = 17
@@ -462,7 +462,7 @@ Partial Public Class Form1
                         update_RunMonitor_Device(data_array)
                     End If
 
-                ElseIf end_code = "0406" Then
+                ElseIf cmd_code = "0406" Then
 
                     If McRcvCnt = 374 Then
                         Dim dataidx As UInt16 = 17
@@ -487,13 +487,13 @@ Partial Public Class Form1
 
             ElseIf RspBuff(0) = 21 Then
 
-                Dim end_code As String = ""
-                end_code &= Chr(CmdBuff(17))
-                end_code &= Chr(CmdBuff(18))
-                end_code &= Chr(CmdBuff(19))
-                end_code &= Chr(CmdBuff(20))
+                Dim cmd_code As String = ""
+                cmd_code &= Chr(CmdBuff(17))
+                cmd_code &= Chr(CmdBuff(18))
+                cmd_code &= Chr(CmdBuff(19))
+                cmd_code &= Chr(CmdBuff(20))
                 ' A rejected "0801" command resets MelComm_RunMonCmd.
-                If end_code = "0801" Then
+                If cmd_code = "0801" Then
                     MelComm_RunMonCmd = 0
                 End If
 

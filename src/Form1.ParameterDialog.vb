@@ -328,14 +328,14 @@ Partial Public Class Form1
 
             datano = 2
             For i As Integer = 0 To C1650ParaInfo.Length - 1
-                Dim stringly As String()
+                Dim header_ary As String()
                 ' The header cell is split on every space, so only the first word of the name is
                 ' saved; the reader ignores this field.
-                stringly = servo_para_dlg.DataGridView_ServoPara.Rows(i).HeaderCell.Value.Split(" ")
+                header_ary = servo_para_dlg.DataGridView_ServoPara.Rows(i).HeaderCell.Value.Split(" ")
 
-                ArrayServoParaData(datano) = stringly(0)
+                ArrayServoParaData(datano) = header_ary(0)
                 ArrayServoParaData(datano) += ","
-                ArrayServoParaData(datano) += stringly(1)
+                ArrayServoParaData(datano) += header_ary(1)
                 ArrayServoParaData(datano) += ","
                 ArrayServoParaData(datano) &= servo_para_dlg.DataGridView_ServoPara.Item(0, i).Value
                 datano += 1

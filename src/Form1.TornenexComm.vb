@@ -279,7 +279,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        Dim profibus_flg As Integer = 0
+        Dim end_tornenex_flg As Integer = 0
 
         ' The display and log suppression flags last for one exchange only and are cleared after
         ' each run.
@@ -318,7 +318,7 @@ Partial Public Class Form1
                     ' run. The click flag is cleared so the switch happens only once.
                     If (f_Button_Cmd01h_Click = 0) Then
                     Else
-                        profibus_flg = 1
+                        end_tornenex_flg = 1
                         f_Button_Cmd01h_Click = 0
                     End If
                 Case &H2
@@ -834,7 +834,7 @@ Partial Public Class Form1
 
         ' Switches to protocol 0 by reopening the serial port on CommPortName at 19200 baud, then
         ' closing the tornenex dialog.
-        If (profibus_flg <> 0) Then
+        If (end_tornenex_flg <> 0) Then
             f_work_protocol = 0
             init_MelCommSerialPort(CommPortName, 19200)
             SerialPort1.Open()

@@ -12,17 +12,15 @@ Partial Public Class Form1
         ' words (13-15) and eleven two-word I/O values (16-37). Any field added or removed must
         ' change this count.
         Dim WordPoints As Integer = 38
-        ' Variable names do not follow the boxes. RateData holds the drive pulse, RepeatCycleData
-        ' the drive rate and MinOnTimeData the repeat box. The device order follows the boxes.
-        Dim DevData_RateData() As Byte = BitConverter.GetBytes(Convert.ToInt64(TextBox_DrivePulse.Text))
+        Dim DevData_PulseData() As Byte = BitConverter.GetBytes(Convert.ToInt64(TextBox_DrivePulse.Text))
         Dim DevData_SpdHData() As Byte = BitConverter.GetBytes(Convert.ToInt64(TextBox_DriveSpeedH.Text))
         Dim DevData_SpdLData() As Byte = BitConverter.GetBytes(Convert.ToInt64(TextBox_DriveSpeedL.Text))
-        Dim DevData_RepeatCycleData() As Byte = BitConverter.GetBytes(Convert.ToInt64(TextBox_DriveRate.Text))
+        Dim DevData_RateData() As Byte = BitConverter.GetBytes(Convert.ToInt64(TextBox_DriveRate.Text))
         ' These four fields send only bytes 0 and 1, the low 16 bits, as one word.
         Dim DevData_MinPulseData() As Byte = BitConverter.GetBytes(Convert.ToInt32(TextBox_McCmdData_MinPulse.Text))
         Dim DevData_WaitTimeData() As Byte = BitConverter.GetBytes(Convert.ToInt32(TextBox_WaitTime.Text))
-        Dim DevData_DeriveTimeData() As Byte = BitConverter.GetBytes(Convert.ToInt32(TextBox_DriveTime.Text))
-        Dim DevData_MinOnTimeData() As Byte = BitConverter.GetBytes(Convert.ToInt32(TextBox_Repeat.Text))
+        Dim DevData_DriveTimeData() As Byte = BitConverter.GetBytes(Convert.ToInt32(TextBox_DriveTime.Text))
+        Dim DevData_RepeatData() As Byte = BitConverter.GetBytes(Convert.ToInt32(TextBox_Repeat.Text))
 
         Dim DevData_Pulse1Data() As Byte = BitConverter.GetBytes(Convert.ToInt64(TextBox_IoParaPulse1.Text))
         Dim DevData_SpeedH1Data() As Byte = BitConverter.GetBytes(Convert.ToInt64(TextBox_IoParaSpeedH1.Text))
@@ -62,10 +60,10 @@ Partial Public Class Form1
         ' Only bytes 0-3 of the Int64 are sent, low word first, each word as high byte then low
         ' byte. For example 100000 = 0x000186A0 gives bytes A0 86 01 00, sent as "86A0" then
         ' "0001".
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RateData(1).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RateData(0).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RateData(3).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RateData(2).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_PulseData(1).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_PulseData(0).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_PulseData(3).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_PulseData(2).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
 
         iDevDataBuffCnt = Chg_Str_to_Array(DevData_SpdHData(1).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
         iDevDataBuffCnt = Chg_Str_to_Array(DevData_SpdHData(0).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
@@ -77,10 +75,10 @@ Partial Public Class Form1
         iDevDataBuffCnt = Chg_Str_to_Array(DevData_SpdLData(3).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
         iDevDataBuffCnt = Chg_Str_to_Array(DevData_SpdLData(2).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
 
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RepeatCycleData(1).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RepeatCycleData(0).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RepeatCycleData(3).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RepeatCycleData(2).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RateData(1).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RateData(0).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RateData(3).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RateData(2).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
 
         ' The single-word fields are sent as byte 1 then byte 0. For example 500 = 0x01F4 is sent
         ' as "01F4".
@@ -88,13 +86,13 @@ Partial Public Class Form1
         iDevDataBuffCnt = Chg_Str_to_Array(DevData_MinPulseData(0).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
         iDevDataBuffCnt = Chg_Str_to_Array(DevData_WaitTimeData(1).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
         iDevDataBuffCnt = Chg_Str_to_Array(DevData_WaitTimeData(0).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_DeriveTimeData(1).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_DeriveTimeData(0).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_DriveTimeData(1).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_DriveTimeData(0).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
         ' Device 11 is always sent as zero.
         iDevDataBuffCnt = Chg_Str_to_Array("0000", strDevDataBuff, iDevDataBuffCnt)
         ' Device 12 takes the repeat box.
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_MinOnTimeData(1).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
-        iDevDataBuffCnt = Chg_Str_to_Array(DevData_MinOnTimeData(0).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RepeatData(1).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
+        iDevDataBuffCnt = Chg_Str_to_Array(DevData_RepeatData(0).ToString("X2"), strDevDataBuff, iDevDataBuffCnt)
 
         ' Devices 13 to 15 are sent as zero so the I/O values begin at device 16, the same start
         ' the I/O-only write uses.
