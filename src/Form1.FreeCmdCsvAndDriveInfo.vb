@@ -681,8 +681,8 @@ Partial Public Class Form1
                             '台形駆動の場合
                             dispStr_InfoTriangle = "＜台形駆動＞"
                             maxspeed = dataSpeedH
-                            acctime = CDbl(dataDeltaSpeed)
-                            movetime = acctime * 2 + CDbl((dataPulse - dataAccPulse) / dataSpeedH)
+                            acctime = dataDeltaSpeed
+                            movetime = acctime * 2 + (dataPulse - dataAccPulse) / dataSpeedH
                         Else
                             '三角駆動の場合
                             dispStr_InfoTriangle = "＜三角駆動＞"
@@ -702,8 +702,8 @@ Partial Public Class Form1
                             '台形駆動の場合
                             dispStr_InfoTriangle = "＜台形駆動＞"
                             maxspeed = dataSpeedH
-                            acctime = CDbl(dataDeltaSpeed)
-                            movetime = CDbl((dataPulse - dataAccPulse) / dataSpeedH) + acctime * 2
+                            acctime = dataDeltaSpeed
+                            movetime = (dataPulse - dataAccPulse) / dataSpeedH + acctime * 2
                         Else
                             '三角駆動の場合
                             dispStr_InfoTriangle = "＜三角駆動＞"
@@ -723,8 +723,8 @@ Partial Public Class Form1
                             '台形駆動の場合
                             dispStr_InfoTriangle = "＜台形駆動＞"
                             maxspeed = dataSpeedH
-                            acctime = CDbl(dataDeltaSpeed * 2)
-                            movetime = acctime * 2 + CDbl((dataPulse - dataAccPulse) / dataSpeedH)
+                            acctime = dataDeltaSpeed * 2
+                            movetime = acctime * 2 + (dataPulse - dataAccPulse) / dataSpeedH
 
                             dispStr_maxspeed = maxspeed.ToString("F1")
                             dispStr_acctime = acctime.ToString("F6")
@@ -759,8 +759,8 @@ Partial Public Class Form1
                             dataDeltaSpeed = 2 * dataDeltaSpeed
                             dataAccPulse = 2 * dataAccPulse
                             maxspeed = dataSpeedH
-                            acctime = CDbl(dataDeltaSpeed)
-                            movetime = acctime * 2 + CDbl((dataPulse - dataAccPulse) / dataSpeedH)
+                            acctime = dataDeltaSpeed
+                            movetime = acctime * 2 + (dataPulse - dataAccPulse) / dataSpeedH
                         Else
                             '三角駆動の場合
                             dispStr_InfoTriangle = "＜三角駆動＞"
