@@ -8,8 +8,6 @@ Partial Class Form1
 
 
     Private Sub Open_TornenexDialog()
-        Dim res As DialogResult
-
         ' While the flag is nonzero a dialog is already showing, so a second request only brings
         ' that one forward instead of creating another instance.
         If (flg_open_tornenex_dlg <> 0) Then
@@ -71,7 +69,7 @@ Partial Class Form1
         tornenex_dialog.ActiveControl = tornenex_dialog.Button_CloseDialog   '初期フォーカスの設定
         ' ShowDialog is modal: it returns only after the dialog closes, and the main window takes
         ' no input meanwhile.
-        res = tornenex_dialog.ShowDialog()
+        tornenex_dialog.ShowDialog()
 
     End Sub
 End Class

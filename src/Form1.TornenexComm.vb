@@ -978,7 +978,6 @@ Partial Public Class Form1
 
     Private Function check_TornenexAns() As String
         Dim j As Integer
-        Dim AnsStr As String
 
         Dim chksum As UInt32 = 0
         Dim rsp_len As Byte = RspBuff(0)
@@ -986,8 +985,7 @@ Partial Public Class Form1
         ' Under 4 bytes the packet is rejected before any indexing, which also keeps rsp_len - 1
         ' from going negative.
         If (rsp_len < 4) Then
-            AnsStr = "正常なパケットを受信できませんでした"
-            Return (AnsStr)
+            Return ("正常なパケットを受信できませんでした")
         End If
 
         ' The sum takes every byte except the last, length byte included, and keeps the low 8
@@ -997,16 +995,13 @@ Partial Public Class Form1
         Next
         chksum = chksum And 255
         If (chksum <> RspBuff(rsp_len - 1)) Then
-            AnsStr = "チェックサムが一致しません"
-            Return (AnsStr)
+            Return ("チェックサムが一致しません")
         End If
 
         ' The state is the upper nibble of byte 2. end_process_Cmd01h treats 0 as success, and any
         ' accepted packet makes f_TornenexAnsState non-negative.
-        Dim AnsState As Byte = CByte(RspBuff(2) And &HF0)
-        f_TornenexAnsState = AnsState
-        AnsStr = ""    ' OK!!
-        Return (AnsStr)
+        f_TornenexAnsState = RspBuff(2) And &HF0
+        Return ("")    ' OK!!
     End Function
 
 

@@ -913,7 +913,6 @@ Partial Public Class Form1
                             Me.tornenex_dialog.Label_Spnt_Passed.Text = "★変曲点通過"
                         End If
 
-                        esflag = Me.RspBuff(10)
                         ' Position, speed and cycle are signed 32-bit values in host byte order,
                         ' which is little-endian on Windows PCs. They are also kept in the
                         ' C1650_Now fields.
@@ -928,9 +927,6 @@ Partial Public Class Form1
                         Me.C1650_NowCycle = NowCycleData
                         TextBox_NowCycle.Text = NowCycleData.ToString
 
-                        rdata = BitConverter.ToUInt16(Me.RspBuff, 23)
-                        rdata = BitConverter.ToUInt16(Me.RspBuff, 25)
-                        rdata = BitConverter.ToUInt16(Me.RspBuff, 27)
                         rdata = BitConverter.ToUInt16(Me.RspBuff, 29)
                         Me.tornenex_dialog.TextBox_FpgaVer.Text = rdata.ToString("X4")
 
@@ -938,7 +934,6 @@ Partial Public Class Form1
                         Me.tornenex_dialog.TextBox_SpdCtrl_Dir.Text = esflag.ToString
                         esflag = Me.RspBuff(32)
                         Me.tornenex_dialog.TextBox_SpdCtrl_Range.Text = esflag.ToString
-                        rdata = BitConverter.ToUInt16(Me.RspBuff, 33)
                         rdata = BitConverter.ToUInt16(Me.RspBuff, 35)
                         Me.tornenex_dialog.TextBox_SpdCtrl_FixAD.Text = rdata.ToString
                         rdata_s = BitConverter.ToInt32(Me.RspBuff, 37)
