@@ -88,41 +88,37 @@ Partial Public Class Form1
 
     Private Sub TextBox_McDebugData_Word_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs)
         Dim D_No As Int32
-        Dim D_Num As Int32
+        Dim Pr_No As Int32
 
         If e.KeyCode = Keys.Enter Then
-            ' Only a signed integer of 1 to 5 digits is accepted. The text itself, not n, is what
-            ' gets sent, as one word.
+            ' Only a signed integer of 1 to 5 digits is accepted. The text is sent as one word.
             If (System.Text.RegularExpressions.Regex.IsMatch(sender.Text, ("^[+-]?[0-9]{1,5}$"))) Then
-                Dim n As Int64
-                n = Convert.ToInt64(sender.Text)
-
                 Select Case sender.Name
                     Case "TextBox_McCmdData_Rate"
                         D_No = 6
-                        D_Num = 3
+                        Pr_No = 3
                     Case "TextBox_McCmdData_MinPulse"
                         D_No = 8
-                        D_Num = 4
+                        Pr_No = 4
                     Case "TextBox_McCmdData_WaitTime"
                         D_No = 9
-                        D_Num = 5
+                        Pr_No = 5
                     Case "TextBox_McCmdData_DriveTime"
                         D_No = 10
-                        D_Num = 6
+                        Pr_No = 6
                     Case "TextBox_McCmdData_RepeatCnt"
                         D_No = 12
-                        D_Num = 7
+                        Pr_No = 7
                     Case "TextBox_McParameter_Rate"
                         D_No = 36
-                        D_Num = 20
+                        Pr_No = 20
                     Case Else
                         Exit Sub
                 End Select
 
                 ' This is set before the write is issued. Boxes not listed above leave it
                 ' unchanged.
-                req_update_C1650_ParaNo = D_Num
+                req_update_C1650_ParaNo = Pr_No
                 CmdAct_WriteWordDevice_StrData(D_No, &H1, sender.Text)
 
             End If
@@ -131,62 +127,59 @@ Partial Public Class Form1
 
     Private Sub TextBox_McDebugData_Long_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs)
         Dim D_No As Int32
-        Dim D_Num As Int32
+        Dim Pr_No As Int32
 
         If e.KeyCode = Keys.Enter Then
             ' Only a signed integer of 1 to 10 digits is accepted. It is sent as two words, so
             ' these D numbers step by 2.
             If (System.Text.RegularExpressions.Regex.IsMatch(sender.Text, ("^[+-]?[0-9]{1,10}$"))) Then
-                Dim n As Int64
-                n = Convert.ToInt64(sender.Text)
-
                 Select Case sender.Name
                     Case "TextBox_McCmdData_Pulse"
                         D_No = 0
-                        D_Num = 0
+                        Pr_No = 0
                     Case "TextBox_McCmdData_HSpeed"
                         D_No = 2
-                        D_Num = 1
+                        Pr_No = 1
                     Case "TextBox_McCmdData_LSpeed"
                         D_No = 4
-                        D_Num = 2
+                        Pr_No = 2
                     Case "TextBox_McParameter_Pulse1"
                         ' Parameter pulse and speed values interleave in pairs: Pulse1 is at D16
                         ' and HSpeed1 at D18, then Pulse2 at D20, and so on.
                         D_No = 16
-                        D_Num = 10
+                        Pr_No = 10
                     Case "TextBox_McParameter_Pulse2"
                         D_No = 20
-                        D_Num = 12
+                        Pr_No = 12
                     Case "TextBox_McParameter_Pulse3"
                         D_No = 24
-                        D_Num = 14
+                        Pr_No = 14
                     Case "TextBox_McParameter_Pulse4"
                         D_No = 28
-                        D_Num = 16
+                        Pr_No = 16
                     Case "TextBox_McParameter_HSpeed1"
                         D_No = 18
-                        D_Num = 11
+                        Pr_No = 11
                     Case "TextBox_McParameter_HSpeed2"
                         D_No = 22
-                        D_Num = 13
+                        Pr_No = 13
                     Case "TextBox_McParameter_HSpeed3"
                         D_No = 26
-                        D_Num = 15
+                        Pr_No = 15
                     Case "TextBox_McParameter_HSpeed4"
                         D_No = 30
-                        D_Num = 17
+                        Pr_No = 17
                     Case "TextBox_McParameter_JogSpeed"
                         D_No = 32
-                        D_Num = 18
+                        Pr_No = 18
                     Case "TextBox_McParameter_LSpeed"
                         D_No = 34
-                        D_Num = 19
+                        Pr_No = 19
                     Case Else
                         Exit Sub
                 End Select
 
-                req_update_C1650_ParaNo = D_Num
+                req_update_C1650_ParaNo = Pr_No
                 CmdAct_WriteWordDevice_StrData(D_No, &H2, sender.Text)
 
             End If
