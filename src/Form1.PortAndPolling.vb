@@ -491,17 +491,17 @@ Partial Public Class Form1
                     Button_GetInfo.BackColor = Color.Transparent
                     Button_GetInfo.Text = SelectWord(37, SelLanguage)
 
-                    Dim serch_port = ""
+                    Dim search_port = ""
                     For Each d As String In System.IO.Ports.SerialPort.GetPortNames()
-                        serch_port = d
-                        If serch_port = CommPortName Then
+                        search_port = d
+                        If search_port = CommPortName Then
                             Exit For
                         End If
                     Next
 
-                    ' If nothing matched, serch_port holds the last listed name or stays empty, so
+                    ' If nothing matched, search_port holds the last listed name or stays empty, so
                     ' the comparison is repeated here.
-                    If serch_port = CommPortName Then
+                    If search_port = CommPortName Then
                         If f_work_protocol = 1 Then
                             init_TornenexSerialPort(CommPortName, 38400)
                         Else

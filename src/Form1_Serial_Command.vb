@@ -343,7 +343,7 @@ Partial Public Class Form1
         BackgroundWorker_MC_Type4_4CFrame.RunWorkerAsync()
     End Sub
 
-    Private Sub TextBox_DirveData_TextChanged(sender As Object, e As EventArgs) _
+    Private Sub TextBox_DriveData_TextChanged(sender As Object, e As EventArgs) _
         Handles TextBox_DrivePulse.TextChanged,
             TextBox_DriveSpeedH.TextChanged,
             TextBox_DriveSpeedL.TextChanged,
@@ -412,7 +412,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub TextBox_DirveRate_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) _
+    Private Sub TextBox_DriveRate_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) _
         Handles TextBox_DriveRate.PreviewKeyDown
 
         If e.KeyCode <> Keys.Enter Then
@@ -494,7 +494,7 @@ Partial Public Class Form1
         CmdAct_WriteWordDevice_StrData(0 + 4, 2, sender.Text)
     End Sub
 
-    Private Sub TextBox_DirveRate_Leave(sender As Object, e As EventArgs) _
+    Private Sub TextBox_DriveRate_Leave(sender As Object, e As EventArgs) _
         Handles TextBox_DriveRate.Leave
 
         Dim new_val As Integer
